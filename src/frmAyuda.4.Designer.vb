@@ -1,0 +1,4 @@
+Partial Class frmAyuda
+    Inherits System.Windows.Forms.Form
+
+End Class
