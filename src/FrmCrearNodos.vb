@@ -1,3 +1,4 @@
+Imports Mono.Data.Sqlite
 Imports ConexionBD
 Imports Comprobaciones
 Imports Utilidades
@@ -157,9 +158,9 @@ Public Class FrmCrearNodos
     ''' </summary>
     Public Function ejecutarComando(ByVal consulta As String) As Boolean
         Dim _resultado As Boolean = False
-        Dim conexion As OleDb.OleDbConnection = Nothing
+        Dim conexion As SqliteConnection = Nothing
         If AbrirConexionNuevo(conexion) Then
-            Dim cmd As OleDb.OleDbCommand = New OleDb.OleDbCommand(consulta, conexion)
+            Dim cmd As SqliteCommand = New SqliteCommand(consulta, conexion)
             If cmd.ExecuteNonQuery() > 0 Then
                 _resultado = True
             End If
@@ -170,11 +171,11 @@ Public Class FrmCrearNodos
     ''' <summary>
     ''' On failure it shows the exception text and returns False.
     ''' </summary>
-    Public Function AbrirConexionNuevo(ByRef conexion As OleDb.OleDbConnection) As Boolean
-        Dim miAdaptador As OleDb.OleDbDataAdapter
+    Public Function AbrirConexionNuevo(ByRef conexion As SqliteConnection) As Boolean
+        Dim miAdaptador As SqliteDataAdapter
 
         Dim cPool As String = "CADENA_CONEXION_PLACEHOLDER"
-        conexion = New OleDb.OleDbConnection(cPool)
+        conexion = New SqliteConnection(cPool)
 
         Dim _resultado As Boolean = True
         'intentamos realizar la conexion para modificar datos

@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports Mono.Data.Sqlite
 Imports Comprobaciones.Comprobaciones
 Imports ConexionBD.ConexionBD
 Imports PermisosEmpleado.PermisosEmpleado
@@ -19,7 +19,7 @@ Partial Public Class frmAyuda
 
     Public Sub CargarGridConsultas()
         Dim dt As DataTable = DataTableCache.Table
-        Dim connection As OleDbConnection = OleDbConnectionCache.Connection
+        Dim connection As SqliteConnection = OleDbConnectionCache.Connection
         ' The same fragment is read in EliminarAudio, so loading and deleting use the same source
         ' text.
         Dim SqlSelectStr As String = EmbeddedStringReader.ReadString(29719)
@@ -27,7 +27,7 @@ Partial Public Class frmAyuda
         ' If the connection does not open, the grid keeps its previous rows.
         If AbrirConexionNuevo(connection) Then
 
-            Dim command As New OleDbDataAdapter(EmbeddedStringReader.ReadString(31239) & SqlSelectStr & EmbeddedStringReader.ReadString(31439), connection)
+            Dim command As New SqliteDataAdapter(EmbeddedStringReader.ReadString(31239) & SqlSelectStr & EmbeddedStringReader.ReadString(31439), connection)
             dt = New DataTable
             Dim dad As Integer = command.Fill(dt)
             Me.gridConsultas.DataSource = dt
@@ -251,7 +251,7 @@ Partial Public Class frmAyuda
     Public Function EliminarAudio(idAudio As Integer) As Boolean
         Dim borrado As Boolean = EmbeddedDataReader.ReadInt32(7592) <> 0
 
-        Dim connection As OleDbConnection = OleDbConnectionCache.Connection
+        Dim connection As SqliteConnection = OleDbConnectionCache.Connection
         Dim SqlSelectStr As String = EmbeddedStringReader.ReadString(29719)
 
         ' If the connection does not open, the starting value of borrado is returned and nothing
@@ -260,7 +260,7 @@ Partial Public Class frmAyuda
 
             'Preparamos el borrado
             Dim borrado1 As String = EmbeddedStringReader.ReadString(15953) & SqlSelectStr & EmbeddedStringReader.ReadString(30477) & CStr(idAudio)
-            Dim command1 As New OleDbCommand(borrado1, connection)
+            Dim command1 As New SqliteCommand(borrado1, connection)
 
             'Realizamos el borrado
             If command1.ExecuteNonQuery > EmbeddedDataReader.ReadInt32(7596) Then

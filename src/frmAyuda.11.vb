@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports Mono.Data.Sqlite
 Imports System.Runtime.InteropServices
 Imports System.Security.Permissions
 Imports System.Security.Principal
@@ -51,7 +51,7 @@ Partial Public Class frmAyuda
 
             RegistrarRespuesta(txtRespuestaTexto.Text, nuevoId)
 
-            Call EnviarCorreoIxrotra(txtRespuestaTexto.Text)
+            Call EnviarCorreoPablo(txtRespuestaTexto.Text)
             Call LoadProgramData()
             'Limpiamos el arbol de relacionados
             trvEnlaces.Nodes.Clear()
@@ -119,6 +119,23 @@ Partial Public Class frmAyuda
         End While
         Return retorno
     End Function
+
+    ''' <summary>
+    ''' Stores the text of an answer under its id, as BuildAnswerText reads it back: the row of
+    ''' the id takes the new text, or a new row is written when the id has none.
+    ''' </summary>
+    Private Sub RegistrarRespuesta(texto As String, id As Long)
+        Dim actualizar As New SqliteCommand("UPDATE CNT_RESPUESTAS SET DATO = @dato, FECHAULTIMOMOD = @fecha WHERE ID = @id", _database.conexion)
+        actualizar.Parameters.AddWithValue("@dato", texto)
+        actualizar.Parameters.AddWithValue("@fecha", Date.Now.ToString("yyyy-MM-dd HH:mm:ss"))
+        actualizar.Parameters.AddWithValue("@id", id)
+        If actualizar.ExecuteNonQuery() = 0 Then
+            actualizar.CommandText = "INSERT INTO CNT_RESPUESTAS (ID, DATO, FECHAULTIMOMOD, ID_CLIENTE, ID_TIENDA) VALUES (@id, @dato, @fecha, @cliente, @tienda)"
+            actualizar.Parameters.AddWithValue("@cliente", _database.idCliente)
+            actualizar.Parameters.AddWithValue("@tienda", _database.tienda)
+            actualizar.ExecuteNonQuery()
+        End If
+    End Sub
     Private Sub SendEmailResponse(sender As Object, e As EventArgs) Handles cmdEnviarRespuestaTexto.Click
         ' When this check on the address fails, nothing is sent and focus returns to the address
         ' box.
@@ -192,7 +209,7 @@ Partial Public Class frmAyuda
         ' Both dates go through style 105 conversion, which drops the time, so every search from
         ' yesterday matches whatever its hour.
         Dim SQL As String = "SELECT * FROM CNT_ARBOL_BUSQUEDA A WHERE (CONVERT(DATETIME, CONVERT(VARCHAR(10), A.FECHA_BUSCAR, 105), 105)) = (CONVERT(DATETIME, CONVERT(VARCHAR(10), GETDATE() -1, 105), 105)) ORDER BY IDREFERENCIA DESC"
-        Dim adaptadorX As New OleDbDataAdapter(SQL, _database.conexion)
+        Dim adaptadorX As New SqliteDataAdapter(SQL, _database.conexion)
         _categoriesDataSet = New DataSet("dsAnterior")
         _categoriesDataSet.Reset()
         Dim cuantos As Integer = adaptadorX.Fill(_categoriesDataSet, TB_BUSQUEDA)
@@ -212,7 +229,7 @@ Partial Public Class frmAyuda
 
             Dim ntTreeNode As New TreeNode
             ntTreeNode.Text = lstRow.Item(CAMPO_PREGUNTA).ToString().Trim()
-            ntTreeNode.Tag = New Categoria(Integer.Parse(lstRow.Item(CAMPO_ID).ToString()), Integer.Parse(lstRow.Item(CAMPO_IDR).ToString()), lstRow.Item(CAMPO_PREGUNTA).ToString.Trim(), Integer.Parse(lstRow.Item(CAMPO_VISITAS).ToString()), Integer.Parse(lstRow.Item(CAMPO_IDTEXTORESPUESTA).ToString()))
+            ntTreeNode.Tag = New Categoria(Integer.Parse(lstRow.Item(CAMPO_ID).ToString()), Integer.Parse(lstRow.Item(CAMPO_IDR).ToString()), lstRow.Item(CAMPO_PREGUNTA).ToString.Trim(), Integer.Parse(lstRow.Item(CAMPO_VISITAS).ToString()), Integer.Parse(lstRow.Item(CAMPO_IDTEXTORESPUESTA).ToString()), 0, 0)
 
             If nodePadre Is Nothing Then
                 trvAnterior.Nodes.Add(ntTreeNode)

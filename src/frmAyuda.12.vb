@@ -1,4 +1,6 @@
+Imports Mono.Data.Sqlite
 Imports System.IO
+Imports EnvioEmail.EnvioEmail
 
 Partial Public Class frmAyuda
 
@@ -150,7 +152,7 @@ Partial Public Class frmAyuda
     Private Sub LoadDataSet()
         Dim sDataAdapterStr As String
         sDataAdapterStr = "Select * from Almacen"
-        Dim sDataAdapter As New OleDb.OleDbDataAdapter(sDataAdapterStr, _database.conexion)
+        Dim sDataAdapter As New SqliteDataAdapter(sDataAdapterStr, _database.conexion)
         _dataSet = New DataSet("Almacen")
         _dataSet.Reset()
         Dim regs As Integer = sDataAdapter.Fill(_dataSet, "Almacen")

@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports Mono.Data.Sqlite
 
 Partial Public Class frmAyuda
     Inherits Form
@@ -9,11 +9,11 @@ Partial Public Class frmAyuda
     ''' </summary>
     Public Function ejecutarAzure(ByVal consulta As String) As Boolean
         Dim b As Boolean = False
-        Dim conexionAzure As OleDbConnection = Nothing
+        Dim conexionAzure As SqliteConnection = Nothing
 
         If AbrirConexionNuevo(conexionAzure) Then
 
-            Dim com As New OleDbCommand(consulta, conexionAzure)
+            Dim com As New SqliteCommand(consulta, conexionAzure)
 
             If com.ExecuteNonQuery() > 0 Then
                 b = True
@@ -46,8 +46,8 @@ Partial Public Class frmAyuda
         Dim i As Integer = _database.GrabacionBD(consulta)
         ' The cloud result is not checked, so the local row stays even when the cloud write fails.
         Dim j As Boolean = ejecutarAzure(consulta)
-        GrabarArchivoResuleto(txtRespuestaCliente.Text, numeroOrden)
-        EnviarCorreoIxrotra(txtRespuestaCliente.Text)
+        RellenaConocimiento(txtRespuestaCliente.Text, numeroOrden)
+        EnviarCorreoPablo(txtRespuestaCliente.Text)
         LoadProgramData()
         ' The tree is emptied before being rebuilt from the data just reloaded.
         trvEnlaces.Nodes.Clear()
@@ -115,7 +115,7 @@ Partial Public Class frmAyuda
         i = _database.GrabacionBD(consulta)
         ejecutarAzure(consulta)
 
-        EnviarCorreoIxrotra(txtPreguntaCliente.Text)
+        EnviarCorreoPablo(txtPreguntaCliente.Text)
         LoadProgramData()
         trvEnlaces.Nodes.Clear()
 
@@ -257,7 +257,7 @@ Partial Public Class frmAyuda
         Dim consulta1 As String
 
         consulta1 = "SELECT * FROM paternidadAnterior"
-        Dim sqlDat As New OleDbDataAdapter(consulta1, _database.conexion)
+        Dim sqlDat As New SqliteDataAdapter(consulta1, _database.conexion)
         ' The data set is replaced, so it holds only the paternidadAnterior table afterwards.
         _categoriesDataSet = New DataSet("arbol")
         _categoriesDataSet.Reset()

@@ -1,5 +1,5 @@
 Option Strict Off
-Imports System.Data.OleDb
+Imports Mono.Data.Sqlite
 Imports ConexionBD.ConexionBD
 Imports Redimensionar
 Imports System.Speech.Synthesis
@@ -92,7 +92,7 @@ Partial Public Class frmAyuda
         End Select
         ' _condicionArbol is used as the table name. The row with id 0 is excluded.
         consulta_sql = "select * from " & _condicionArbol & " where id<>0"
-        Dim adaptador As New OleDbDataAdapter(consulta_sql, _database.conexion)
+        Dim adaptador As New SqliteDataAdapter(consulta_sql, _database.conexion)
         _audioData = New DataSet("Datos")
         _audioData.Reset()
         ' This replaces _audioData with a new DataSet, so rows from a previously loaded tree are

@@ -1,8 +1,6 @@
 Partial Public Class frmAyuda
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents _optTPV As RadioButton
-
     Private Sub OnSendEmailClick(sender As Object, e As EventArgs) Handles cmdEnviar.Click
 
         If HasAmountAboveLimit(txtEmail.Text) = True Then
@@ -143,7 +141,7 @@ Partial Public Class frmAyuda
 
     End Sub
 
-    Private Sub OnTpvChecked(sender As Object, e As EventArgs) Handles _optTPV.CheckedChanged
+    Private Sub OnTpvChecked(sender As Object, e As EventArgs) Handles optTPV.CheckedChanged
         If _hasLoaded = True Then
             If _optTPV.Checked = True Then
                 _previewMode = "Server TPV"

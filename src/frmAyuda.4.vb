@@ -180,6 +180,19 @@ Partial Public Class frmAyuda
 
     End Function
 
+    ''' <summary>
+    ''' Stores the text of an answer in the answer table of the tree under its id, as
+    ''' GetAnswerText reads it back.
+    ''' </summary>
+    Private Sub RellenaConocimiento(texto As String, id As Long)
+        Dim insertar As New Mono.Data.Sqlite.SqliteCommand("INSERT INTO [" & _answerTableName & "] (solicitud, ProgramaTipoPrograma, idCliente, tienda) VALUES (@id, @texto, @cliente, @tienda)", _database.conexion)
+        insertar.Parameters.AddWithValue("@id", id)
+        insertar.Parameters.AddWithValue("@texto", texto)
+        insertar.Parameters.AddWithValue("@cliente", _database.idCliente)
+        insertar.Parameters.AddWithValue("@tienda", _database.tienda)
+        insertar.ExecuteNonQuery()
+    End Sub
+
     Private Sub OnCategorySelected(sender As Object, e As TreeViewEventArgs) Handles trvEnlaces.AfterSelect
 
         ' The body runs only once the flag is already True. The flag is set at the end, so a

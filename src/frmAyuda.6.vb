@@ -29,9 +29,9 @@ Partial Public Class frmAyuda
         ' An answer whose keys include Tablas gets a Seleccionar node, and any other answer gets a
         ' TablaGeneral node.
         If _currentAnswer.Contains(ArbolClaves.Tablas) Then
-            Return CrearNodoPadre(New Permisos(ArbolClaves.Tablas, ArbolClaves.Seleccionar, Titulo), Mensaje)
+            Return CrearPermiso(New Permisos(ArbolClaves.Tablas, ArbolClaves.Seleccionar, Titulo), Mensaje)
         Else
-            Return CrearNodoPadre(New Permisos(ArbolClaves.Tablas, ArbolClaves.TablaGeneral, Titulo), Mensaje)
+            Return CrearPermiso(New Permisos(ArbolClaves.Tablas, ArbolClaves.TablaGeneral, Titulo), Mensaje)
         End If
     End Function
 #End Region

@@ -16,7 +16,7 @@ Imports Comprobaciones.Comprobaciones
 Partial Public Class frmAyuda
     Inherits System.Windows.Forms.Form
 
-    Private Function CrearNodo(ByVal p As Permisos, ByVal titulo As String) As TreeNode
+    Private Function CrearPermiso(ByVal p As Permisos, ByVal titulo As String) As TreeNode
         Dim nodo As New TreeNode
         nodo.Text = titulo
         nodo.Tag = p
@@ -34,7 +34,7 @@ Partial Public Class frmAyuda
     ''' Yes/No with a question icon, with No as the default button.
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        CopiainserccionPermisos()
+        CargarPermisosUsuario()
         Dim result As MsgBoxResult = MsgBox("Desea Grabar los Cambios?", 36 + 256, "Grabacion")
         If result = MsgBoxResult.Yes Then
 

@@ -1,9 +1,10 @@
+Imports Mono.Data.Sqlite
 Partial Public Class frmAyuda
     Inherits System.Windows.Forms.Form
 
     Function ejecutarComando() As Boolean
         Dim res As Boolean = False
-        Dim cn As OleDb.OleDbConnection = Nothing
+        Dim cn As SqliteConnection = Nothing
         Dim tab As String = classConexion.tablas.numeroTabla(0)
         If AbrirConexionNuevo(cn) Then
 
@@ -31,8 +32,8 @@ Partial Public Class frmAyuda
             End If
 
 
-            Dim insertCmd As OleDb.OleDbCommand
-            insertCmd = New OleDb.OleDbCommand(comando, cn)
+            Dim insertCmd As SqliteCommand
+            insertCmd = New SqliteCommand(comando, cn)
             If insertCmd.ExecuteNonQuery > 0 Then
                 Dim idMensaje As Long
                 ' Only a message that parses as a whole number repoints rows in
@@ -59,13 +60,13 @@ Partial Public Class frmAyuda
 
     Function ObtenerMaximoRespuestaAltavoz() As Long
         Dim numero As Long = 0
-        Dim conex As OleDb.OleDbConnection = Nothing
+        Dim conex As SqliteConnection = Nothing
         Dim tabl As String = classConexion.tablas.numeroTabla(0)
 
 
         If AbrirConexionNuevo(conex) Then
             Dim cns As String = "Select max(ID) from " & tabl
-            Dim OleDA As New OleDb.OleDbDataAdapter(cns, conex)
+            Dim OleDA As New SqliteDataAdapter(cns, conex)
             Dim myTable As New DataTable
             Dim cant As Integer = OleDA.Fill(myTable)
 
@@ -88,14 +89,14 @@ Partial Public Class frmAyuda
     Public Function EjecutarConsulta() As String
         Dim res As String = ""
 
-        Dim conex As OleDb.OleDbConnection = Nothing
+        Dim conex As SqliteConnection = Nothing
         Dim tabla As String = classConexion.tablas.numeroTabla(0)
 
         If AbrirConexionNuevo(conex) Then
 
             Dim cadena As String = "select * from " & tabla & " where Numero=" & txtIdAudio.Tag
 
-            Dim adaptador As New OleDb.OleDbDataAdapter(cadena, conex)
+            Dim adaptador As New SqliteDataAdapter(cadena, conex)
             Dim myTable As New DataTable
             Dim examen As Integer = adaptador.Fill(myTable)
 
@@ -121,11 +122,11 @@ Partial Public Class frmAyuda
     ''' On failure the error is shown and False is returned. The caller then skips all database
     ''' work.
     ''' </summary>
-    Function AbrirConexionNuevo(ByRef conexion As OleDb.OleDbConnection) As Boolean
+    Function AbrirConexionNuevo(ByRef conexion As SqliteConnection) As Boolean
 
-        Dim OleDAconn As OleDb.OleDbDataAdapter = Nothing
+        Dim OleDAconn As SqliteDataAdapter = Nothing
         Dim CadenaConexion As String = classConexion.conexionGeneral.conexion
-        conexion = New OleDb.OleDbConnection(CadenaConexion)
+        conexion = New SqliteConnection(CadenaConexion)
         Dim res As Boolean = True
         Try
             conexion.Open()

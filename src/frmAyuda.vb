@@ -1,6 +1,6 @@
 Imports System.IO 'Para leer y escribir ficheros
 Imports System.Data.SqlClient
-Imports System.Data.OleDb
+Imports Mono.Data.Sqlite
 Imports EnvioEmail.Email
 Imports Utilidades.Aplicacion
 Imports EmbeddedResources
@@ -167,7 +167,7 @@ Partial Public Class frmAyuda
 
     Private Sub LoadProgramData()
         Dim consulta As String
-        Dim adaptador As OleDbDataAdapter
+        Dim adaptador As SqliteDataAdapter
         ' Only offsets 0 to 6 set the fields. Any other value leaves the previous values, and on
         ' first use _audioPath stays Nothing, so ToLower in CargarCombosEnlaces would throw.
         Select Case _selectedCategoryId - EmbeddedDataReader.ReadInt32(5784)
@@ -208,7 +208,7 @@ Partial Public Class frmAyuda
                 _condicionArbol = EmbeddedStringReader.ReadString(8292)
         End Select
         consulta = EmbeddedStringReader.ReadString(8331) & _audioPath & EmbeddedStringReader.ReadString(9115)
-        adaptador = New OleDbDataAdapter(consulta, _database.conexion)
+        adaptador = New SqliteDataAdapter(consulta, _database.conexion)
         _dataSet = New DataSet(EmbeddedStringReader.ReadString(9232))
         _dataSet.Reset()
         ' The table name passed here is the one LoadLinkNodes and LoadAudioNodes look up.

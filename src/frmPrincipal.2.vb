@@ -3,15 +3,6 @@ Imports EmbeddedResources
 Partial Public Class frmPrincipal
     Inherits Form
 
-    Dim _startupFormId As Integer = EmbeddedDataReader.ReadInt32(14532)
-    Dim _lastLoadedId As Integer = EmbeddedDataReader.ReadInt32(14536)
-    Dim _showHelpHints As Boolean = EmbeddedDataReader.ReadInt32(14540) <> 0
-    Dim _allowEditing As Boolean = EmbeddedDataReader.ReadInt32(14544) <> 0
-    Dim _confirmDeletes As Boolean = EmbeddedDataReader.ReadInt32(14548) <> 0
-    Dim _autoSaveEnabled As Boolean = EmbeddedDataReader.ReadInt32(14552) <> 0
-    Dim _isInitialized As Boolean = EmbeddedDataReader.ReadInt32(14556) <> 0
-    Dim _isLegacyConnection As Boolean = EmbeddedDataReader.ReadInt32(14560) <> 0
-    Dim _databaseKind As String = EmbeddedStringReader.ReadString(36583)
     Dim _employeeAccess As PermisosEmpleado.PermisosEmpleado = New PermisosEmpleado.PermisosEmpleado(CStr(EmbeddedDataReader.ReadInt32(14564)), EmbeddedStringReader.ReadString(36999))
     ''' <summary>
     ''' Field initializers run in declaration order. The connection is opened here, before the
@@ -57,7 +48,7 @@ Partial Public Class frmPrincipal
         ApplyLegendColors()
         LoadAllAnswers()
         _lastMousePosition = txtRespuestaCliente.Location
-        LoadQuestions()
+        SearchPreguntas()
     End Sub
 
     Private Sub LoadCustomerInfo()

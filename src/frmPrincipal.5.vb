@@ -219,4 +219,20 @@ Partial Public Class frmPrincipal
         End While
     End Sub
 
+    ''' <summary>
+    ''' Joins, in id order, the respuesta pieces stored for one source question.
+    ''' </summary>
+    Private Function GetAnswerText(idPreguntaOrigen As Long) As String
+        Dim texto As String = ""
+        Using consulta As New Mono.Data.Sqlite.SqliteCommand("SELECT respuesta FROM SelmeLio_respuestas WHERE id_preguntas_origen = @id ORDER BY id", _database.conexion)
+            consulta.Parameters.AddWithValue("@id", idPreguntaOrigen)
+            Using lector = consulta.ExecuteReader()
+                While lector.Read
+                    texto = texto & lector.Item("respuesta")
+                End While
+            End Using
+        End Using
+        Return texto
+    End Function
+
 End Class

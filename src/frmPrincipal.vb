@@ -64,5 +64,11 @@ Partial Public Class frmPrincipal
         ApplyLayoutAndTheme()
     End Sub
 
+    Private Sub ApplyLayoutAndTheme()
+        InitializeComponent()
+        Dim colorF As New Redimensionar.Colorear(_database.conexion, _utilities.disco_num, _utilities.proc)
+        colorF.ColorearFormulario(Me)
+    End Sub
+
 
 End Class

@@ -1,0 +1,13 @@
+' Stand-in for the maker's PermisosEmpleado library (the employee's sign-in and permissions),
+' which cannot be had here: it keeps the employee code it is given and names the user of this
+' session.
+Namespace PermisosEmpleado
+    Public Class PermisosEmpleado
+        Public codigo As Long
+        Public nombre As String = Environment.UserName
+
+        Public Sub New(codigo As String, permisos As String)
+            Me.codigo = CLng(Val(codigo))
+        End Sub
+    End Class
+End Namespace
