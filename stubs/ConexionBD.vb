@@ -88,7 +88,9 @@ Namespace ConexionBD
         Public Function Insert_BD_Local(tabla As String, campos As String, reservado As String) As Integer
             Dim cmd As New SqliteCommand("", conexion)
             Dim columnas As New List(Of String)
-            For Each par In Asignaciones(campos)
+            Dim pares = Asignaciones(campos)
+            If pares Is Nothing Then Return 0
+            For Each par In pares
                 columnas.Add(par.Key)
                 cmd.Parameters.AddWithValue("@p" & columnas.Count, par.Value)
             Next
@@ -101,7 +103,9 @@ Namespace ConexionBD
         Public Function Update_BD_Local(tabla As String, campos As String, condicion As String) As Integer
             Dim cmd As New SqliteCommand("", conexion)
             Dim columnas As New List(Of String)
-            For Each par In Asignaciones(campos)
+            Dim pares = Asignaciones(campos)
+            If pares Is Nothing Then Return 0
+            For Each par In pares
                 columnas.Add(par.Key & " = @p" & (columnas.Count + 1))
                 cmd.Parameters.AddWithValue("@p" & columnas.Count, par.Value)
             Next
@@ -124,13 +128,14 @@ Namespace ConexionBD
             End Try
         End Function
 
-        ''' <summary>Splits "col = 'valor', col2 = 'valor2'" into its columns and values ('' stands for one quote).</summary>
+        ''' <summary>Splits "col = 'valor', col2 = 'valor2'" into its columns and values ('' stands for one
+        ''' quote); Nothing, with the error on the console, when the text is no such list.</summary>
         Private Shared Function Asignaciones(campos As String) As List(Of KeyValuePair(Of String, String))
             Dim lista As New List(Of KeyValuePair(Of String, String))
             Dim resto As String = campos
             Do While resto.Trim().Length > 0
                 Dim igual As Integer = resto.IndexOf("="c)
-                If igual < 0 Then Throw New ArgumentException("Lista de campos no valida: " & campos)
+                If igual < 0 Then Return Fallo("Lista de campos no valida: " & campos)
                 Dim columna As String = resto.Substring(0, igual).Trim().TrimStart(","c).Trim()
                 resto = resto.Substring(igual + 1).TrimStart()
                 Dim valor As String
@@ -138,7 +143,7 @@ Namespace ConexionBD
                     Dim fin As Integer = 1
                     Do
                         fin = resto.IndexOf("'"c, fin)
-                        If fin < 0 Then Throw New ArgumentException("Falta una comilla de cierre: " & campos)
+                        If fin < 0 Then Return Fallo("Falta una comilla de cierre: " & campos)
                         If fin + 1 < resto.Length AndAlso resto(fin + 1) = "'"c Then fin += 2 Else Exit Do
                     Loop
                     valor = resto.Substring(1, fin - 1).Replace("''", "'")
@@ -151,6 +156,11 @@ Namespace ConexionBD
                 lista.Add(New KeyValuePair(Of String, String)(columna, valor))
             Loop
             Return lista
+        End Function
+
+        Private Shared Function Fallo(mensaje As String) As List(Of KeyValuePair(Of String, String))
+            Console.Error.WriteLine("ConexionBD: " & mensaje)
+            Return Nothing
         End Function
     End Class
 
