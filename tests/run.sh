@@ -3,7 +3,7 @@
 # The last line says "N passed, N failed"; the exit code is non-zero when a test fails.
 set -eu
 cd "$(dirname "$0")/.."
-dotnet build tests/Tests.vbproj -nologo -v q
+dotnet build tests/Tests.vbproj -nologo -v q -clp:ErrorsOnly
 paquetes=$(dotnet nuget locals global-packages --list | sed 's/^global-packages: //')
 salida=tests/bin/Debug/net48/resultado.txt
 export MONO_IOMAP=all
