@@ -87,29 +87,20 @@ Namespace ConexionBD
         ''' always passes an empty third argument, which this stand-in does not use.</summary>
         Public Function Insert_BD_Local(tabla As String, campos As String, reservado As String) As Integer
             Dim cmd As New SqliteCommand("", conexion)
-            Dim columnas As New List(Of String)
-            Dim pares = Asignaciones(campos)
-            If pares Is Nothing Then Return 0
-            For Each par In pares
-                columnas.Add(par.Key)
-                cmd.Parameters.AddWithValue("@p" & columnas.Count, par.Value)
-            Next
+            Dim columnas = Asignaciones(campos, cmd)
+            If columnas Is Nothing Then Return 0
             cmd.CommandText = "INSERT INTO " & tabla & " (" & String.Join(", ", columnas) & ") VALUES (" &
-                String.Join(", ", Enumerable.Range(1, columnas.Count).Select(Function(i) "@p" & i)) & ")"
+                String.Join(", ", columnas.Select(Function(c, i) "@p" & i)) & ")"
             Return Ejecutar(cmd)
         End Function
 
         ''' <summary>Updates tabla with a list such as " cod = '5'" in the rows that meet condicion.</summary>
         Public Function Update_BD_Local(tabla As String, campos As String, condicion As String) As Integer
             Dim cmd As New SqliteCommand("", conexion)
-            Dim columnas As New List(Of String)
-            Dim pares = Asignaciones(campos)
-            If pares Is Nothing Then Return 0
-            For Each par In pares
-                columnas.Add(par.Key & " = @p" & (columnas.Count + 1))
-                cmd.Parameters.AddWithValue("@p" & columnas.Count, par.Value)
-            Next
-            cmd.CommandText = "UPDATE " & tabla & " SET " & String.Join(", ", columnas) & If(condicion = "", "", " WHERE " & condicion)
+            Dim columnas = Asignaciones(campos, cmd)
+            If columnas Is Nothing Then Return 0
+            cmd.CommandText = "UPDATE " & tabla & " SET " & String.Join(", ", columnas.Select(Function(c, i) c & " = @p" & i)) &
+                If(condicion = "", "", " WHERE " & condicion)
             Return Ejecutar(cmd)
         End Function
 
@@ -128,10 +119,11 @@ Namespace ConexionBD
             End Try
         End Function
 
-        ''' <summary>Splits "col = 'valor', col2 = 'valor2'" into its columns and values ('' stands for one
-        ''' quote); Nothing, with the error on the console, when the text is no such list.</summary>
-        Private Shared Function Asignaciones(campos As String) As List(Of KeyValuePair(Of String, String))
-            Dim lista As New List(Of KeyValuePair(Of String, String))
+        ''' <summary>Gives the columns of "col = 'valor', col2 = 'valor2'" and adds their values to cmd as @p0,
+        ''' @p1... ('' stands for one quote); Nothing, with the error on the console, when the text is no
+        ''' such list.</summary>
+        Private Shared Function Asignaciones(campos As String, cmd As SqliteCommand) As List(Of String)
+            Dim lista As New List(Of String)
             Dim resto As String = campos
             Do While resto.Trim().Length > 0
                 Dim igual As Integer = resto.IndexOf("="c)
@@ -153,12 +145,13 @@ Namespace ConexionBD
                     valor = If(coma < 0, resto, resto.Substring(0, coma)).Trim()
                     resto = If(coma < 0, "", resto.Substring(coma))
                 End If
-                lista.Add(New KeyValuePair(Of String, String)(columna, valor))
+                cmd.Parameters.AddWithValue("@p" & lista.Count, valor)
+                lista.Add(columna)
             Loop
             Return lista
         End Function
 
-        Private Shared Function Fallo(mensaje As String) As List(Of KeyValuePair(Of String, String))
+        Private Shared Function Fallo(mensaje As String) As List(Of String)
             Console.Error.WriteLine("ConexionBD: " & mensaje)
             Return Nothing
         End Function
