@@ -77,8 +77,8 @@ Namespace EnvioEmail
                 Loop
                 If nombre <> "" Then cabeceras(nombre) = valor
             Loop
-            Dim cuerpo As String = String.Join(vbCrLf, lineas.Skip(i + 1))
-            Dim codificacion As String = ""
+            Dim cuerpo As String = String.Join(vbCrLf, lineas.Skip(i + 1)).TrimEnd()
+            Dim codificacion As String = Nothing
             cabeceras.TryGetValue("Content-Transfer-Encoding", codificacion)
             Dim remitente As New MailAddress(Decodificar(cabeceras("From")))
             Return Decodificar(cabeceras("Subject")) & "-" & remitente.Address & "-" & remitente.DisplayName & "-" & DecodificarCuerpo(cuerpo, codificacion)
@@ -95,7 +95,7 @@ Namespace EnvioEmail
         End Function
 
         Private Function DecodificarCuerpo(cuerpo As String, codificacion As String) As String
-            Select Case codificacion.ToLower()
+            Select Case LCase(codificacion)
                 Case "base64"
                     Return Text.Encoding.UTF8.GetString(Convert.FromBase64String(cuerpo.Replace(vbCrLf, "")))
                 Case "quoted-printable"
