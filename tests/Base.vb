@@ -10,6 +10,7 @@ Public MustInherit Class Base
 
     <SetUp>
     Public Sub NuevaBase()
+        Mensajes.Clear()
         For Each f In Directory.GetFiles(Carpeta, "*.db")
             File.Delete(f)
         Next
