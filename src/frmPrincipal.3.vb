@@ -180,7 +180,7 @@ Partial Public Class frmPrincipal
             IDPregunta = lector.Item("IDPREGUNTA")
             nombreImagen = lector.Item("NOMBRE_ARCHIVO")
             Dim nFila = gridPreguntas.Rows.Add()
-            With gridPreguntas.Rows(gridPreguntas.Rows.GetLastRow(0))
+            With gridPreguntas.Rows(nFila)
                 .Cells("indice").Value = indice
                 .Cells("IDPregunta").Value = indicePregunta
                 .Cells("RespuestaPregunta").Value = nombreImagen

@@ -34,19 +34,38 @@ Partial Public Class frmPrincipal
                     lblMovRespuesta.Visible = True
                     lblMovRespuesta.BackColor = Color.Yellow
                     StartAnswerAnimation()
-                    If txtPreguntaCliente.Tag Is Nothing Or txtPreguntaCliente.Text = "" Then
-                        txtPreguntaCliente.Tag = gridRespuestas.Rows(e.RowIndex).Cells("colIdProblema").Value
-                    Else
-                        If _showHelpHints Then
-                            txtPreguntaCliente.Tag = gridRespuestas.Rows(e.RowIndex).Cells("colIdProblema").Value
-                        End If
-                    End If
-                    If txtPreguntaCliente.Text.Length = 0 Then
-                        _searchText = CStr(gridRespuestas.Rows(e.RowIndex).Cells("colProblema").Value)
-                        txtPreguntaCliente.Text = _searchText
-                    End If
+                    PassQuestionOn(gridRespuestas.Rows(e.RowIndex).Cells("colIdProblema").Value, gridRespuestas.Rows(e.RowIndex).Cells("colProblema").Value)
                 End If
             End If
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A similar question: its delete column opens the delete confirmation, as in gridRespuestas;
+    ''' a click elsewhere hands the question on as gridRespuestas does.
+    ''' </summary>
+    Private Sub HandlePreguntaCellClick(sender As Object, e As DataGridViewCellEventArgs) Handles gridPreguntas.CellClick
+        If e.RowIndex < 0 Then Exit Sub
+        With gridPreguntas.Rows(e.RowIndex)
+            If e.ColumnIndex = gridPreguntas.Columns("Eliminar_1").Index Then
+                ShowDeleteConfirmation(CLng(.Cells("IDPregunta").Value), CLng(.Cells("PregResponsable").Value), CStr(.Cells("Descripcion").Value), CStr(.Cells("RespuestaPregunta").Value))
+            Else
+                PassQuestionOn(.Cells("IDPregunta").Value, .Cells("Descripcion").Value)
+            End If
+        End With
+    End Sub
+
+    Private Sub PassQuestionOn(idProblema As Object, problema As Object)
+        If txtPreguntaCliente.Tag Is Nothing Or txtPreguntaCliente.Text = "" Then
+            txtPreguntaCliente.Tag = idProblema
+        Else
+            If _showHelpHints Then
+                txtPreguntaCliente.Tag = idProblema
+            End If
+        End If
+        If txtPreguntaCliente.Text.Length = 0 Then
+            _searchText = CStr(problema)
+            txtPreguntaCliente.Text = _searchText
         End If
     End Sub
     Private Sub StartAnswerAnimation()

@@ -197,7 +197,7 @@ Partial Public Class frmPrincipal
             claves = MiDTR.Item("claves")
 
             gridRespuestas.Rows.Add()
-            Dim row As DataGridViewRow = gridRespuestas.Rows(gridRespuestas.Rows.GetLastRow(DataGridViewElementStates.Displayed))
+            Dim row As DataGridViewRow = gridRespuestas.Rows(gridRespuestas.Rows.Count - 1)
             row.Cells(0).Value = respuesta
             row.Cells(1).Value = preguntaAnt
             row.Cells(2).Value = claves
@@ -207,7 +207,7 @@ Partial Public Class frmPrincipal
             row = Nothing
 
             i = gridRespuestas.Rows.Add
-            Dim row1 As DataGridViewRow = gridRespuestas.Rows(gridRespuestas.Rows.GetLastRow(DataGridViewElementStates.Displayed))
+            Dim row1 As DataGridViewRow = gridRespuestas.Rows(gridRespuestas.Rows.Count - 1)
             row1.Cells(0).Value = ""
             row1.Cells(1).Value = preguntaAnt
             row1.Cells(2).Value = GetAnswerText(idPreguntaOrigen)
@@ -220,12 +220,20 @@ Partial Public Class frmPrincipal
     End Sub
 
     ''' <summary>
-    ''' Joins, in id order, the respuesta pieces stored for one source question.
+    ''' Joins, in id order, the respuesta pieces stored for one source question, in the company
+    ''' and store scope of LoadAllAnswers (ids are shared between companies and stores).
     ''' </summary>
     Private Function GetAnswerText(idPreguntaOrigen As Long) As String
         Dim texto As String = ""
-        Using consulta As New Mono.Data.Sqlite.SqliteCommand("SELECT respuesta FROM SelmeLio_respuestas WHERE id_preguntas_origen = @id ORDER BY id", _database.conexion)
+        Dim sentencia As String = "SELECT respuesta FROM SelmeLio_respuestas WHERE id_preguntas_origen = @id"
+        If _database.idCliente > 0 Then
+            sentencia = sentencia & " AND empresa = @empresa"
+            If _database.tienda > 0 Then sentencia = sentencia & " AND tienda = @tienda"
+        End If
+        Using consulta As New Mono.Data.Sqlite.SqliteCommand(sentencia & " ORDER BY id", _database.conexion)
             consulta.Parameters.AddWithValue("@id", idPreguntaOrigen)
+            consulta.Parameters.AddWithValue("@empresa", _database.idCliente)
+            consulta.Parameters.AddWithValue("@tienda", _database.tienda)
             Using lector = consulta.ExecuteReader()
                 While lector.Read
                     texto = texto & lector.Item("respuesta")

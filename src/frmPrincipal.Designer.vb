@@ -44,6 +44,7 @@ Partial Class frmPrincipal
         Me.PreguntaColumnSecond = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.CodRespuestaColumnSecond = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DescripcionColumnSecond = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.PregEstadoColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.lblMensajeEnviado = New System.Windows.Forms.Label()
         Me.lblMovRespuesta = New System.Windows.Forms.Label()
         Me.Label9 = New System.Windows.Forms.Label()
@@ -58,6 +59,11 @@ Partial Class frmPrincipal
         Me.Pregunta = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.codRespuesta = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Descripcion = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.IDRespuestaColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.PreguntaColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DescripcionColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.ResponsableColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.EstadoColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.cmdEnviar = New System.Windows.Forms.Button()
         Me.txtRespuestaCliente = New System.Windows.Forms.TextBox()
         Me.lblTitRespuesta = New System.Windows.Forms.Label()
@@ -442,7 +448,7 @@ Partial Class frmPrincipal
         DataGridViewCellStyle1.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.gridPreguntas.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle1
         Me.gridPreguntas.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.gridPreguntas.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.EliminarColumnSecond, Me.IndiceColumnSecond, Me.CodPreguntaColumnSecond, Me.PreguntaColumnSecond, Me.CodRespuestaColumnSecond, Me.DescripcionColumnSecond})
+        Me.gridPreguntas.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.EliminarColumnSecond, Me.IndiceColumnSecond, Me.CodPreguntaColumnSecond, Me.PreguntaColumnSecond, Me.CodRespuestaColumnSecond, Me.DescripcionColumnSecond, Me.PregEstadoColumn})
         DataGridViewCellStyle2.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         DataGridViewCellStyle2.BackColor = System.Drawing.SystemColors.Window
         DataGridViewCellStyle2.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
@@ -475,24 +481,24 @@ Partial Class frmPrincipal
         Me.IndiceColumnSecond.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
         Me.IndiceColumnSecond.FillWeight = 1.0!
         Me.IndiceColumnSecond.HeaderText = "Nº"
-        Me.IndiceColumnSecond.Name = "indice_1"
+        Me.IndiceColumnSecond.Name = "indice"
         '
         'CodPreguntaColumnSecond
         '
         Me.CodPreguntaColumnSecond.HeaderText = "codPregunta"
-        Me.CodPreguntaColumnSecond.Name = "codpregunta_1"
+        Me.CodPreguntaColumnSecond.Name = "IDPregunta"
         Me.CodPreguntaColumnSecond.Visible = False
         '
         'PreguntaColumnSecond
         '
         Me.PreguntaColumnSecond.HeaderText = "Pregunta"
-        Me.PreguntaColumnSecond.Name = "pregunta_1"
+        Me.PreguntaColumnSecond.Name = "RespuestaPregunta"
         Me.PreguntaColumnSecond.Visible = False
         '
         'CodRespuestaColumnSecond
         '
         Me.CodRespuestaColumnSecond.HeaderText = "codRespuesta"
-        Me.CodRespuestaColumnSecond.Name = "codrespuesta_1"
+        Me.CodRespuestaColumnSecond.Name = "PregResponsable"
         Me.CodRespuestaColumnSecond.Visible = False
         '
         'DescripcionColumnSecond
@@ -501,7 +507,12 @@ Partial Class frmPrincipal
         Me.DescripcionColumnSecond.FillWeight = 1.0!
         Me.DescripcionColumnSecond.HeaderText = "Preguntas similares"
         Me.DescripcionColumnSecond.MaxInputLength = 100
-        Me.DescripcionColumnSecond.Name = "descripcion_1"
+        Me.DescripcionColumnSecond.Name = "Descripcion"
+        '
+        'PregEstadoColumn
+        '
+        Me.PregEstadoColumn.Name = "PregEstado"
+        Me.PregEstadoColumn.Width = 10
         '
         'lblMensajeEnviado
         '
@@ -597,7 +608,7 @@ Partial Class frmPrincipal
         DataGridViewCellStyle4.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.gridRespuestas.ColumnHeadersDefaultCellStyle = DataGridViewCellStyle4
         Me.gridRespuestas.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.gridRespuestas.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Eliminar, Me.indice, Me.codPregunta, Me.Pregunta, Me.codRespuesta, Me.Descripcion})
+        Me.gridRespuestas.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.indice, Me.codRespuesta, Me.Descripcion, Me.Eliminar, Me.IDRespuestaColumn, Me.PreguntaColumn, Me.Pregunta, Me.codPregunta, Me.DescripcionColumn, Me.ResponsableColumn, Me.EstadoColumn})
         DataGridViewCellStyle5.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         DataGridViewCellStyle5.BackColor = System.Drawing.SystemColors.Window
         DataGridViewCellStyle5.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Pixel, CType(0, Byte))
@@ -622,7 +633,7 @@ Partial Class frmPrincipal
         Me.Eliminar.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.AllCells
         Me.Eliminar.HeaderText = ""
         Me.Eliminar.Image = CType(resources.GetObject("Eliminar.Image"), System.Drawing.Image)
-        Me.Eliminar.Name = "Eliminar"
+        Me.Eliminar.Name = "colSeleccionar"
         Me.Eliminar.Width = 24
         '
         'indice
@@ -635,19 +646,19 @@ Partial Class frmPrincipal
         'codPregunta
         '
         Me.codPregunta.HeaderText = "codPregunta"
-        Me.codPregunta.Name = "codPregunta"
+        Me.codPregunta.Name = "colIdProblema"
         Me.codPregunta.Visible = False
         '
         'Pregunta
         '
         Me.Pregunta.HeaderText = "Pregunta"
-        Me.Pregunta.Name = "Pregunta"
+        Me.Pregunta.Name = "colProblema"
         Me.Pregunta.Visible = False
         '
         'codRespuesta
         '
         Me.codRespuesta.HeaderText = "codRespuesta"
-        Me.codRespuesta.Name = "codRespuesta"
+        Me.codRespuesta.Name = "colIdResolucion"
         Me.codRespuesta.Visible = False
         '
         'Descripcion
@@ -656,7 +667,32 @@ Partial Class frmPrincipal
         Me.Descripcion.FillWeight = 1.0!
         Me.Descripcion.HeaderText = "Preguntas similares"
         Me.Descripcion.MaxInputLength = 100
-        Me.Descripcion.Name = "Descripcion"
+        Me.Descripcion.Name = "colRespuesta"
+        '
+        'IDRespuestaColumn
+        '
+        Me.IDRespuestaColumn.Name = "IDRespuesta"
+        Me.IDRespuestaColumn.Visible = False
+        '
+        'PreguntaColumn
+        '
+        Me.PreguntaColumn.Name = "PREGUNTA"
+        Me.PreguntaColumn.Visible = False
+        '
+        'DescripcionColumn
+        '
+        Me.DescripcionColumn.Name = "DESCRIPCION"
+        Me.DescripcionColumn.Visible = False
+        '
+        'ResponsableColumn
+        '
+        Me.ResponsableColumn.Name = "responsable"
+        Me.ResponsableColumn.Visible = False
+        '
+        'EstadoColumn
+        '
+        Me.EstadoColumn.Name = "Estado"
+        Me.EstadoColumn.Width = 10
         '
         'cmdEnviar
         '
@@ -1058,6 +1094,12 @@ Partial Class frmPrincipal
     Friend WithEvents Pregunta As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents codRespuesta As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Descripcion As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents IDRespuestaColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents PreguntaColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DescripcionColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ResponsableColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents EstadoColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents PregEstadoColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents cmdEnviar As System.Windows.Forms.Button
     Friend WithEvents txtRespuestaCliente As System.Windows.Forms.TextBox
     Friend WithEvents lblTitRespuesta As System.Windows.Forms.Label
