@@ -14,7 +14,6 @@ Public Class PrincipalTests
     End Sub
 
     Private Sub Abrir()
-        Mensajes.Clear()
         ventana = New frmPrincipal()
         Responder(Sub() ventana.Show())
     End Sub
