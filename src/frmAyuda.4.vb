@@ -11,6 +11,14 @@ Partial Public Class frmAyuda
 
     Friend WithEvents optGratisoft As System.Windows.Forms.RadioButton
 
+    Private Sub OnGratisoftChecked(sender As Object, e As EventArgs) Handles optGratisoft.CheckedChanged
+        If _hasLoaded Then
+            If optGratisoft.Checked Then
+                _previewMode = "Gratisoft"
+                CargarVistaPrevia()
+            End If
+        End If
+    End Sub
 
     Private Sub SelectProgramOption(cod As Long, texto As String)
 

@@ -9,6 +9,31 @@ Partial Public Class frmAyuda
     Inherits Form
 
     ''' <summary>
+    ''' The host opens this window with its connection, utilities and signed-in employee, as it
+    ''' opens frmPrincipal; a client code above 0 loads that client's address and name.
+    ''' </summary>
+    Public Sub New(_bd As ConexionBD.ConexionBD, _ut As Utilidades.Utilidades1, _
+                  _empleadoAcceso As PermisosEmpleado.PermisosEmpleado, _
+                  Optional _codCliente As Long = -1)
+        ' The collaborators and the values the code reads are set before the controls exist.
+        _database = _bd
+        _utilities = _ut
+        _employeePermissions = _empleadoAcceso
+        _codigoCliente = _codCliente
+        _isLoaded = _bd IsNot Nothing
+        ' The employee's permission keys, which the permission tree is built from.
+        _currentAnswer = _empleadoAcceso.permisos
+        _bindingEnlaces = New BindingSource
+        ' HistoricoEnvios.FECHA, as the mail library writes it.
+        _dateFormat = "yyyy-MM-dd"
+        ' The media extension of the preview: mp4 serves both its audio/ and its video/mp4 source.
+        _audioStatus = "mp4"
+        InitializeComponent()
+        Dim colorF As New Redimensionar.Colorear(_database.conexion, _utilities.disco_num, _utilities.proc)
+        colorF.ColorearFormulario(Me)
+    End Sub
+
+    ''' <summary>
     ''' This runs on every close, whatever its cause, and replaces the shared form reference each
     ''' time.
     ''' </summary>

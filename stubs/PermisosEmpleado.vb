@@ -5,9 +5,12 @@ Namespace PermisosEmpleado
     Public Class PermisosEmpleado
         Public codigo As Long
         Public nombre As String = Environment.UserName
+        ''' <summary>The employee's permission keys, as given at sign-in.</summary>
+        Public permisos As String
 
         Public Sub New(codigo As String, permisos As String)
             Me.codigo = CLng(Val(codigo))
+            Me.permisos = permisos
         End Sub
     End Class
 End Namespace
