@@ -95,7 +95,7 @@ Namespace EnvioEmail
         End Function
 
         Private Function DecodificarCuerpo(cuerpo As String, codificacion As String) As String
-            Select Case codificacion.ToLower()
+            Select Case LCase(codificacion)
                 Case "base64"
                     Return Text.Encoding.UTF8.GetString(Convert.FromBase64String(cuerpo.Replace(vbCrLf, "")))
                 Case "quoted-printable"
