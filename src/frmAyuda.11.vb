@@ -8,7 +8,7 @@ Partial Public Class frmAyuda
     Inherits System.Windows.Forms.Form
 
     Private Sub SearchMessageClick(sender As Object, e As EventArgs) Handles txtBuscaMensaje.TextChanged
-        ApplyGridFilter(txtBuscaMensaje.Text, CStr(3538))
+        ApplyGridFilter(txtBuscaMensaje.Text, EmbeddedResources.EmbeddedStringReader.ReadString(3538))
     End Sub
 
 #Region "Enviar respuesta texto"
