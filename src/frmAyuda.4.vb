@@ -11,6 +11,14 @@ Partial Public Class frmAyuda
 
     Friend WithEvents optGratisoft As System.Windows.Forms.RadioButton
 
+    Private Sub OnGratisoftChecked(sender As Object, e As EventArgs) Handles optGratisoft.CheckedChanged
+        If _hasLoaded Then
+            If optGratisoft.Checked Then
+                _previewMode = "Gratisoft"
+                CargarVistaPrevia()
+            End If
+        End If
+    End Sub
 
     Private Sub SelectProgramOption(cod As Long, texto As String)
 
@@ -138,22 +146,8 @@ Partial Public Class frmAyuda
 
     Private Function HasAmountAboveLimit(Respuesta As String) As Boolean
 
-        HasAmountAboveLimit = False
-
-        ' Texts of 5 characters or fewer, or without a colon, return False.
-        If Respuesta.Length > 5 Then
-            If Respuesta.Contains(":") Then
-                Dim respuestasplitaux = Split(Respuesta, ":")(0)
-                If respuestasplitaux.Contains("Programa") Then
-                    ' The length counts the space after "Programa". "Programa Nomina: x" gives "
-                    ' Nomina", 7 characters, so True. "Programa AB: x" gives " AB", 3 characters,
-                    ' so False.
-                    If Trim(Split(respuestasplitaux, "Programa")(1).Length) > 4 Then
-                        HasAmountAboveLimit = True
-                    End If
-                End If
-            End If
-        End If
+        ' It checks the e-mail address: a letter, then '@', then a '.', as its callers' messages ask.
+        HasAmountAboveLimit = Respuesta Like "*[A-Za-z]*@*.*"
 
     End Function
 
