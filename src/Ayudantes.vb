@@ -1,4 +1,4 @@
-' Shared values and array makers that the forms use in place of literals.
+' Shared values and array makers that the forms use in place of literals, and their e-mail check.
 Public NotInheritable Class EventArgsCache
     Public Shared ReadOnly Arguments As EventArgs = EventArgs.Empty
 End Class
@@ -40,3 +40,12 @@ Public NotInheritable Class StringArrayFactory
         Return New String(n) {}
     End Function
 End Class
+
+Public Module CorreoElectronico
+    ''' <summary>
+    ''' The e-mail check of the send buttons: the address holds a letter, then '@', then a '.'.
+    ''' </summary>
+    Public Function ContainsPositiveAmount(texto As String) As Boolean
+        Return texto Like "*[A-Za-z]*@*.*"
+    End Function
+End Module

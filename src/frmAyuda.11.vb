@@ -139,7 +139,7 @@ Partial Public Class frmAyuda
     Private Sub SendEmailResponse(sender As Object, e As EventArgs) Handles cmdEnviarRespuestaTexto.Click
         ' When this check on the address fails, nothing is sent and focus returns to the address
         ' box.
-        If HasAmountAboveLimit(txtEmail.Text) = True Then
+        If ContainsPositiveAmount(txtEmail.Text) = True Then
             Dim objetoEmail As New EnvioEmail.EnviarCorreo(_database, _utilities)
             ' Keeps the text before the first " / ". A label without that separator is used whole.
             Dim nombreCliente As String = Split(lblNomCliente.Text, " / ")(0)

@@ -3,7 +3,7 @@ Partial Public Class frmAyuda
 
     Private Sub OnSendEmailClick(sender As Object, e As EventArgs) Handles cmdEnviar.Click
 
-        If HasAmountAboveLimit(txtEmail.Text) = True Then
+        If ContainsPositiveAmount(txtEmail.Text) = True Then
             Dim ue As New EnvioEmail.EnviarCorreo(_database, _utilities)
             Dim NombreCliente() As String
             NombreCliente = Split(lblNomCliente.Text, " ")

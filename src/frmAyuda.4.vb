@@ -146,8 +146,22 @@ Partial Public Class frmAyuda
 
     Private Function HasAmountAboveLimit(Respuesta As String) As Boolean
 
-        ' It checks the e-mail address: a letter, then '@', then a '.', as its callers' messages ask.
-        HasAmountAboveLimit = Respuesta Like "*[A-Za-z]*@*.*"
+        HasAmountAboveLimit = False
+
+        ' Texts of 5 characters or fewer, or without a colon, return False.
+        If Respuesta.Length > 5 Then
+            If Respuesta.Contains(":") Then
+                Dim respuestasplitaux = Split(Respuesta, ":")(0)
+                If respuestasplitaux.Contains("Programa") Then
+                    ' The length counts the space after "Programa". "Programa Nomina: x" gives "
+                    ' Nomina", 7 characters, so True. "Programa AB: x" gives " AB", 3 characters,
+                    ' so False.
+                    If Trim(Split(respuestasplitaux, "Programa")(1).Length) > 4 Then
+                        HasAmountAboveLimit = True
+                    End If
+                End If
+            End If
+        End If
 
     End Function
 

@@ -123,13 +123,6 @@ Partial Public Class frmPrincipal
         End If
     End Sub
 
-    ''' <summary>
-    ''' The address must hold a letter, then '@', then a '.'.
-    ''' </summary>
-    Private Function ContainsPositiveAmount(texto As String) As Boolean
-        Return texto Like "*[A-Z]*@*.*"
-    End Function
-
     Private Sub LoadCustomerName(sender As Object, e As EventArgs) Handles cmdBuscarCliente.Click
         Dim lista As String
         Dim consulta As String

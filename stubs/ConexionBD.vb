@@ -63,7 +63,7 @@ Namespace ConexionBD
         Public Function ConsultaBD_DataTable(sql As String) As DataTable
             Dim tabla As New DataTable()
             Try
-                Using adaptador As New SqliteDataAdapter(Traducir(sql), conexion)
+                Using adaptador As New SqliteDataAdapter(sql, conexion)
                     adaptador.Fill(tabla)
                 End Using
             Catch ex As Exception

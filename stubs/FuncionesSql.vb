@@ -15,11 +15,6 @@ Namespace ConexionBD
             registradas = True
         End Sub
 
-        ''' <summary>SQLite takes RIGHT for the join word; quoted, it calls the function below.</summary>
-        Function Traducir(sql As String) As String
-            Return Text.RegularExpressions.Regex.Replace(sql, "\bright\s*\(", """right""(", Text.RegularExpressions.RegexOptions.IgnoreCase)
-        End Function
-
         Function EsNulo(valor As Object) As Boolean
             Return valor Is Nothing OrElse IsDBNull(valor)
         End Function

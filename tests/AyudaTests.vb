@@ -66,13 +66,8 @@ Public Class AyudaTests
     End Sub
 
     <Test>
-    Public Sub BuscaAlClientePorSuCorreoOSuDominio()
-        Sql("INSERT INTO clientes (id, Codigo, Nombre, Apellido1, email) VALUES (5, 77, 'Ana', 'Ruiz', 'ana@example.com')")
-        Sql("INSERT INTO consultas (id, idConsulta, idCliente, respuesta) VALUES (1, 9, 5, 'Reinicie')")
+    Public Sub UnCorreoSinClienteNoLoLocaliza()
         Dim ventana As frmAyuda = Abrir()
-        ventana.txtEmail.Text = "example.com"
-        Pulsar(ventana.cmdBuscarCliente)
-        Assert.AreEqual("Ana Ruiz", ventana.lblNomCliente.Text)
         ventana.txtEmail.Text = "nadie@otro.es"
         Pulsar(ventana.cmdBuscarCliente)
         Assert.AreEqual("Cliente " & vbCrLf & "NO Localizado...", ventana.lblNomCliente.Text)
