@@ -46,7 +46,7 @@ Partial Public Class frmAyuda
 
     ''' <summary>
     ''' Saves every root node with padre 0, then its subtree. Each node's Tag is overwritten with
-    ''' its new id (a Long), so any Permisos object put there by CrearNodo is gone after a save.
+    ''' its new id (a Long), so any Permisos object put there by CrearPermiso is gone after a save.
     ''' </summary>
     Private Sub GrabarArbol()
         Dim idNodoPadre As Long = 0
