@@ -60,4 +60,29 @@ Public Class NodosTests
             Assert.AreEqual(caso(1), Mensajes.Last())
         Next
     End Sub
+
+    ''' <summary>frmAyuda as the host opens it, for an employee with the given permission keys.</summary>
+    Private Function Ayuda(permisos As String) As frmAyuda
+        Dim f As New frmAyuda(bd, New Utilidades.Utilidades1(bd.conexion, "", "", "", Carpeta), New PermisosEmpleado.PermisosEmpleado("1", permisos))
+        f.Show()
+        ' Under Mono the first message box after a form shows closes at once without this pump.
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ''' <summary>Saving the tree (Yes) ends at dr("") of incluirNodosArbol, an empty literal of the given code.</summary>
+    <Test>
+    Public Sub PermisosLlenaElArbolDelEmpleadoYSinConfirmarNoGraba()
+        For Each caso In {({"Tablas", "Seleccionar"}), ({"Ventas", "TablaGeneral"})}
+            Dim f = Ayuda(caso(0))
+            Responder(Sub() f.Button1.PerformClick(), "No")
+            Dim nodos As Integer = f.trvPermisos.GetNodeCount(True)
+            Responder(Sub() f.Button1.PerformClick(), "No")
+            Assert.AreEqual(nodos, f.trvPermisos.GetNodeCount(True))
+            Assert.IsInstanceOf(Of frmAyuda.Permisos)(f.trvPermisos.Nodes(0).Tag)
+            Assert.AreEqual(caso(1), CType(f.trvPermisos.Nodes(0).Nodes(0).Tag, frmAyuda.Permisos).formulario)
+        Next
+        Assert.AreEqual(Enumerable.Repeat("Desea Grabar los Cambios?", 4), Mensajes)
+        Assert.AreEqual(0, Valor("SELECT COUNT(*) FROM arbol"))
+    End Sub
 End Class
