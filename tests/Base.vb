@@ -16,8 +16,6 @@ Public MustInherit Class Base
         Next
         If Directory.Exists(Path.Combine(Carpeta, "Correo")) Then Directory.Delete(Path.Combine(Carpeta, "Correo"), True)
         bd = ConexionBD.ConexionBD.AbrirConexion()
-        ' NUnit keeps one instance of the class for all its tests.
-        Mensajes.Clear()
         ' Under Mono the first modal dialog of a thread that has not pumped messages yet closes
         ' at once; one pump first lets the message boxes of the tests wait for their answer.
         Application.DoEvents()
