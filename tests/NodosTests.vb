@@ -61,6 +61,21 @@ Public Class NodosTests
         Next
     End Sub
 
+    ''' <summary>The host's handler (examples/AnfitrionAyuda): an error of the window is reported and the window goes on.</summary>
+    Private Shared Sub Informar(sender As Object, e As Threading.ThreadExceptionEventArgs)
+        Console.Error.WriteLine("frmAyuda: " & e.Exception.Message)
+    End Sub
+
+    <SetUp>
+    Public Sub Atender()
+        AddHandler Application.ThreadException, AddressOf Informar
+    End Sub
+
+    <TearDown>
+    Public Sub Soltar()
+        RemoveHandler Application.ThreadException, AddressOf Informar
+    End Sub
+
     ''' <summary>frmAyuda as the host opens it, for an employee with the given permission keys.</summary>
     Private Function Ayuda(permisos As String) As frmAyuda
         Dim f As New frmAyuda(bd, New Utilidades.Utilidades1(bd.conexion, "", "", "", Carpeta), New PermisosEmpleado.PermisosEmpleado("1", permisos))
