@@ -1,9 +1,10 @@
 #!/usr/bin/env bash
-# Builds the program, the stand-ins and the tests, then runs the tests under Mono and Xvfb.
+# Builds the program, the stand-ins, the host example and the tests, then runs the tests under Mono and Xvfb.
 # The last line says "N passed, N failed"; the exit code is non-zero when a test fails.
 set -eu
 cd "$(dirname "$0")/.."
 dotnet build tests/Tests.vbproj -nologo -v q -clp:ErrorsOnly
+dotnet build examples/AnfitrionAyuda/AnfitrionAyuda.vbproj -nologo -v q -clp:ErrorsOnly
 paquetes=$(dotnet nuget locals global-packages --list | sed 's/^global-packages: //')
 salida=tests/bin/Debug/net48/resultado.txt
 export MONO_IOMAP=all
