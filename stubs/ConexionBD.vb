@@ -1,7 +1,8 @@
 ' Stand-in for the maker's ConexionBD library (the host's database layer), which cannot be had
 ' here. The host database is a SQLite file reached through Mono.Data.Sqlite; the connection
 ' strings come from the program's App.config, and a missing database file is created from the
-' schema esquema.sql that ships beside the program.
+' schema esquema.sql that ships beside the program. A statement that fails is reported on the
+' console and gives no rows, as the program's code expects of its database layer.
 Imports System.Configuration
 Imports Mono.Data.Sqlite
 

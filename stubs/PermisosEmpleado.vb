@@ -1,6 +1,6 @@
 ' Stand-in for the maker's PermisosEmpleado library (the employee's sign-in and permissions),
-' which cannot be had here: it keeps the employee code it is given and names the user of this
-' session.
+' which cannot be had here: it keeps the employee code and permission keys it is given and names
+' the user of this session.
 Namespace PermisosEmpleado
     Public Class PermisosEmpleado
         Public codigo As Long
