@@ -16,7 +16,7 @@ Public Module Constantes
     Public Const gcRespuesta_Seleccionada As String = "Respuesta seleccionada: "
     Public Const gcEligeNodoPadre As String = "Selecciona el Nodo Padre"
     Public Const gcAteCli360 As String = "Atención al cliente"
-    Public Const addSignature As String = "Gestión del conocimiento"
+    Public ReadOnly addSignature As String = Utilidades.Configuracion.Titulo
 
     ' The tree of yesterday's searches (LoadCategoriesData, FillTreeNodes).
     Public Const TB_BUSQUEDA As String = "CNT_ARBOL_BUSQUEDA"
@@ -35,7 +35,7 @@ Public Module Constantes
     Public ReadOnly cont_url As String = ConfigurationManager.AppSettings("UrlContenidos")
 
     ' Attachments, listings, mails and the history grid (frmAyuda.14.vb).
-    Public Const titulo As String = "Gestión del conocimiento"
+    Public ReadOnly titulo As String = Utilidades.Configuracion.Titulo
     Public Const conArbCarg As String = "Programa del nodo actualizado correctamente."
     Public Const conArbNoSel As String = "Seleccione antes un nodo del árbol."
     Public Const opTit As String = "Seleccione el archivo que desea adjuntar"
