@@ -24,10 +24,6 @@ Partial Public Class frmAyuda
         ' The employee's permission keys, which the permission tree is built from.
         _currentAnswer = _empleadoAcceso.permisos
         _bindingEnlaces = New BindingSource
-        ' HistoricoEnvios.FECHA, as the mail library writes it.
-        _dateFormat = "yyyy-MM-dd"
-        ' The media extension of the preview: mp4 serves both its audio/ and its video/mp4 source.
-        _audioStatus = "mp4"
         InitializeComponent()
         Dim colorF As New Redimensionar.Colorear(_database.conexion, _utilities.disco_num, _utilities.proc)
         colorF.ColorearFormulario(Me)

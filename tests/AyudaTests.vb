@@ -130,7 +130,7 @@ Public Class AyudaTests
         Dim ventana As frmAyuda = Abrir()
         Pulsar(ventana.Button26)
         ventana.txtRespuestaCliente.Text = "Reinicie"
-        Dim vista As String = "mp4<p>Reinicie<p><a href= http://localhost/contenidos/enlaces_documentos.aspx?opcionDocumento=2&idEnlace=2  target='_top'><b>Descargar Documento</b></a>"
+        Dim vista As String = "<p>Reinicie<p><a href= http://localhost/contenidos/enlaces_documentos.aspx?opcionDocumento=2&idEnlace=2  target='_top'><b>Descargar Documento</b></a>"
         Assert.AreEqual(vista, ventana.lblVistaPrevia.Text)
         Pulsar(ventana.Button5)
         Assert.AreEqual(vista, Clipboard.GetText())
