@@ -10,14 +10,6 @@ Namespace ConexionBD
             SqliteFunction.RegisterFunction(GetType(FuncionUCase))
             registradas = True
         End Sub
-
-        Function EsNulo(valor As Object) As Boolean
-            Return valor Is Nothing OrElse IsDBNull(valor)
-        End Function
-
-        Function Texto(valor As Object) As String
-            Return Convert.ToString(valor, Globalization.CultureInfo.InvariantCulture)
-        End Function
     End Module
 
     <SqliteFunction(Name:="UCASE", Arguments:=1, FuncType:=FunctionType.Scalar)>
@@ -25,8 +17,8 @@ Namespace ConexionBD
         Inherits SqliteFunction
 
         Public Overrides Function Invoke(args As Object()) As Object
-            If EsNulo(args(0)) Then Return DBNull.Value
-            Return Texto(args(0)).ToUpper()
+            If args(0) Is Nothing OrElse IsDBNull(args(0)) Then Return DBNull.Value
+            Return Convert.ToString(args(0), Globalization.CultureInfo.InvariantCulture).ToUpper()
         End Function
     End Class
 End Namespace
