@@ -160,10 +160,13 @@ Public Class FrmCrearNodos
         Dim _resultado As Boolean = False
         Dim conexion As SqliteConnection = Nothing
         If AbrirConexionNuevo(conexion) Then
-            Dim cmd As SqliteCommand = New SqliteCommand(consulta, conexion)
-            If cmd.ExecuteNonQuery() > 0 Then
-                _resultado = True
-            End If
+            Using conexion
+                Using cmd As SqliteCommand = New SqliteCommand(consulta, conexion)
+                    If cmd.ExecuteNonQuery() > 0 Then
+                        _resultado = True
+                    End If
+                End Using
+            End Using
         End If
         Return _resultado
     End Function
@@ -192,6 +195,7 @@ Public Class FrmCrearNodos
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         'creamos el registro y salimos
+        If txtNomNodo.Text.Length = 0 Then Exit Sub
         Dim idnodo As Long = nuevoIdNodo()
         If chkRaiz.Checked Then IdCategoriaPadre = 0
         Dim SQL As String = "SQL_INSERTAR " & nom_tabla & " SQL_VALORES_B " & idnodo & "', '" & IdCategoriaPadre & _

@@ -30,6 +30,7 @@ Partial Public Class frmAyuda
             Dim command As New SqliteDataAdapter(EmbeddedStringReader.ReadString(31239) & SqlSelectStr & EmbeddedStringReader.ReadString(31439), connection)
             dt = New DataTable
             Dim dad As Integer = command.Fill(dt)
+            connection.Dispose()
             Me.gridConsultas.DataSource = dt
 
             ' The binding source shares the grid's table, so filters set through _bindingEnlaces
@@ -257,26 +258,29 @@ Partial Public Class frmAyuda
         ' If the connection does not open, the starting value of borrado is returned and nothing
         ' is deleted.
         If AbrirConexionNuevo(connection) Then
+            Using connection
 
-            'Preparamos el borrado
-            Dim borrado1 As String = EmbeddedStringReader.ReadString(15953) & SqlSelectStr & EmbeddedStringReader.ReadString(30477) & CStr(idAudio)
-            Dim command1 As New SqliteCommand(borrado1, connection)
+                'Preparamos el borrado
+                Dim borrado1 As String = EmbeddedStringReader.ReadString(15953) & SqlSelectStr & EmbeddedStringReader.ReadString(30477) & CStr(idAudio)
+                Using command1 As New SqliteCommand(borrado1, connection)
 
-            'Realizamos el borrado
-            If command1.ExecuteNonQuery > EmbeddedDataReader.ReadInt32(7596) Then
-                ' The parts are joined in array order, so the index values decide the text of the
-                ' statement.
-                Dim partes As String() = StringArrayFactory.NewStringArray(EmbeddedDataReader.ReadInt32(7600))
-                partes(EmbeddedDataReader.ReadInt32(7604)) = EmbeddedStringReader.ReadString(13354)
-                partes(EmbeddedDataReader.ReadInt32(7608)) = Me._condicionArbol
-                partes(EmbeddedDataReader.ReadInt32(7612)) = EmbeddedStringReader.ReadString(30288)
-                partes(EmbeddedDataReader.ReadInt32(7616)) = CStr(EmbeddedDataReader.ReadInt32(7620))
-                partes(EmbeddedDataReader.ReadInt32(7624)) = EmbeddedStringReader.ReadString(31865)
-                partes(EmbeddedDataReader.ReadInt32(7628)) = CStr(idAudio)
-                Me._database.GrabacionBD(String.Concat(partes))
-                borrado = EmbeddedDataReader.ReadInt32(7632) <> 0
+                    'Realizamos el borrado
+                    If command1.ExecuteNonQuery > EmbeddedDataReader.ReadInt32(7596) Then
+                        ' The parts are joined in array order, so the index values decide the text of the
+                        ' statement.
+                        Dim partes As String() = StringArrayFactory.NewStringArray(EmbeddedDataReader.ReadInt32(7600))
+                        partes(EmbeddedDataReader.ReadInt32(7604)) = EmbeddedStringReader.ReadString(13354)
+                        partes(EmbeddedDataReader.ReadInt32(7608)) = Me._condicionArbol
+                        partes(EmbeddedDataReader.ReadInt32(7612)) = EmbeddedStringReader.ReadString(30288)
+                        partes(EmbeddedDataReader.ReadInt32(7616)) = CStr(EmbeddedDataReader.ReadInt32(7620))
+                        partes(EmbeddedDataReader.ReadInt32(7624)) = EmbeddedStringReader.ReadString(31865)
+                        partes(EmbeddedDataReader.ReadInt32(7628)) = CStr(idAudio)
+                        Me._database.GrabacionBD(String.Concat(partes))
+                        borrado = EmbeddedDataReader.ReadInt32(7632) <> 0
 
-            End If
+                    End If
+                End Using
+            End Using
         End If
 
         Return borrado

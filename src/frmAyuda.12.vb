@@ -57,9 +57,9 @@ Partial Public Class frmAyuda
             continuar = _database.GrabacionBD(sentencia)
 
             ' Guardamos el ultimo creado, para chequear si corresponde crear otro padre.
-            If (NumeroDeNodo > 0) Then
-                If (ExisteNodoPadre(NumeroDeNodo) = False) Then
-                    GuardarPadreTablaArbol(NumeroDeNodo)
+            If (NodoPadre > 0) Then
+                If (ExisteNodoPadre(NodoPadre) = False) Then
+                    GuardarPadreTablaArbol(NodoPadre)
                 End If
             End If
 
@@ -137,9 +137,9 @@ Partial Public Class frmAyuda
                           CStr(idCategoria) + ")"
 
             continuar = _database.GrabacionBD(sentencia)
-            If (NumeroDeNodo > 0) Then
-                If (ExisteNodoPadre(NumeroDeNodo) = False) Then
-                    GuardarPadreTablaArbol(NumeroDeNodo)
+            If (NodoPadre > 0) Then
+                If (ExisteNodoPadre(NodoPadre) = False) Then
+                    GuardarPadreTablaArbol(NodoPadre)
                 End If
             End If
 

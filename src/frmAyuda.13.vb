@@ -12,13 +12,15 @@ Partial Public Class frmAyuda
         Dim conexionAzure As SqliteConnection = Nothing
 
         If AbrirConexionNuevo(conexionAzure) Then
+            Using conexionAzure
+                Using com As New SqliteCommand(consulta, conexionAzure)
 
-            Dim com As New SqliteCommand(consulta, conexionAzure)
+                    If com.ExecuteNonQuery() > 0 Then
+                        b = True
 
-            If com.ExecuteNonQuery() > 0 Then
-                b = True
-
-            End If
+                    End If
+                End Using
+            End Using
 
 
         End If

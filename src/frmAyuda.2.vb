@@ -121,7 +121,7 @@ Partial Public Class frmAyuda
         datos = _database.ConsultaBD_DataTableReader(consulta)
         ' Only the first matching row is used.
         If datos.Read Then
-            txtEmail.Text = Trim(datos("email"))
+            txtEmail.Text = Trim(IIf(IsDBNull(datos("email")), "", datos("email")))
             ' A surname is appended only when it is not DBNull, so a missing surname adds no
             ' separator.
             lblNomCliente.Text = gcMellenor & datos("Nombre") & IIf(IsDBNull(datos("Apellido1")), "", gcApellido & datos("Apellido1")) & IIf(IsDBNull(datos("Apellido2")), "", gcApellido & datos("Apellido2"))

@@ -8,8 +8,9 @@ Partial Public Class frmAyuda
             Dim NombreCliente() As String
             NombreCliente = Split(lblNomCliente.Text, " ")
             Dim CuerpoMensaje As String
-            ' Takes the second space-separated word of the client label as the greeting name.
-            CuerpoMensaje = NombreCliente(1)
+            ' Takes the second space-separated word of the client label as the greeting name, or
+            ' its only word when the label holds one.
+            CuerpoMensaje = If(NombreCliente.Length > 1, NombreCliente(1), NombreCliente(0))
             ' _hasCliente is set by any edit of the email box, so the greeting then uses the
             ' address instead.
             If _hasCliente = True Then

@@ -40,8 +40,8 @@ Partial Public Class frmAyuda
         'Consulto el valor en la base de datos
         Dim oTabla As DataTableReader
         oTabla = _database.ConsultaBD_DataTableReader(sSQL)
-        If oTabla.Read() Then
-            GetOrCreateShipmentId = oTabla.Item("")
+        If oTabla.Read() AndAlso Not IsDBNull(oTabla.Item("")) Then
+            GetOrCreateShipmentId = oTabla.Item("") + 1
             'Actualizo en la BD el el ultimo Codigo para que en siguientes ocasiones no me vuelva a generar el mismo
             Dim resultado As Integer = _database.Update_BD_Local("", " cod = '" & GetOrCreateShipmentId + 1 & "'", "COD_HISTENVIO")
         Else

@@ -26,9 +26,9 @@ Partial Public Class frmAyuda
 
 
     Private Function CreateLinkNode(ByVal Titulo As String, ByVal Mensaje As String, Claves As String) As TreeNode
-        ' An answer whose keys include Tablas gets a Seleccionar node, and any other answer gets a
+        ' A node whose keys include Tablas gets a Seleccionar node, and any other node gets a
         ' TablaGeneral node.
-        If _currentAnswer.Contains(ArbolClaves.Tablas) Then
+        If Claves.Contains(ArbolClaves.Tablas) Then
             Return CrearPermiso(New Permisos(ArbolClaves.Tablas, ArbolClaves.Seleccionar, Titulo), Mensaje)
         Else
             Return CrearPermiso(New Permisos(ArbolClaves.Tablas, ArbolClaves.TablaGeneral, Titulo), Mensaje)

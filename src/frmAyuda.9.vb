@@ -7,52 +7,54 @@ Partial Public Class frmAyuda
         Dim cn As SqliteConnection = Nothing
         Dim tab As String = classConexion.tablas.numeroTabla(0)
         If AbrirConexionNuevo(cn) Then
+            Using cn
 
-            Dim cadenaID As String = "select max(ID) from "
+                Dim cadenaID As String = "select max(ID) from "
 
-            Dim valor As Double = 0
-            Dim comando As String = ""
-
-
-            Dim numero As Long = 0
-            ' The stored Origen is the currently selected category.
-            _currentAnswerId = _selectedCategoryId
-
-            ' A Tag of 0 marks a record not yet saved, so it is inserted under a new ID. Any
-            ' other Tag updates the existing row whose Numero equals it.
-            If txtIdAudio.Tag = 0 Then
-                numero = ObtenerMaximoRespuestaAltavoz()
-                ' Single quotes are doubled so text containing apostrophes stays inside its
-                ' SQL literal. The date is written in the current culture's "G" format.
-                comando = "insert into " & tab & "(ID,Origen, Fecha, Valor, RefSup, Boton, TiposPrograma, Mensaje, TextoAudio) Values(" & numero & "," & _currentAnswerId & ",'" & DateTime.Now.ToString("G") & "'," & valor & ",'" & cadenaID & "','" & cmbBoton.Text.Replace("'", "''") & "','" & cmbTipoPrograma.Text.Replace("'", "''") & "','" & txtMensaje.Text.Replace("'", "''") & "','" & txtTextoAudio.Text.Replace("'", "''") & "')"
-
-            Else
-                numero = txtIdAudio.Tag
-                comando = "update " & tab & " set TextoAudio='" & txtTextoAudio.Text.Replace("'", "''") & "', Valor=" & valor & ", Origen='" & _currentAnswerId & "', RefSup='" & cadenaID & "', Boton='" & cmbBoton.Text.Replace("'", "''") & "', Mensaje='" & txtMensaje.Text.Replace("'", "''") & "', TiposPrograma='" & cmbTipoPrograma.Text.Replace("'", "''") & "' where Numero=" & numero
-            End If
+                Dim valor As Double = 0
+                Dim comando As String = ""
 
 
-            Dim insertCmd As SqliteCommand
-            insertCmd = New SqliteCommand(comando, cn)
-            If insertCmd.ExecuteNonQuery > 0 Then
-                Dim idMensaje As Long
-                ' Only a message that parses as a whole number repoints rows in
-                ' _condicionArbol to the new number. Rows are matched on that ID and on the
-                ' previous audio text kept in txtTextoAudio.Tag.
-                If Long.TryParse(txtMensaje.Text, idMensaje) Then
-                    _database.GrabacionBD("update " & _condicionArbol & " set ID=" & numero & " where ID=" & idMensaje & " and  TextoAudio='" & Convert.ToString(txtTextoAudio.Tag).Replace("'", "''"))
+                Dim numero As Long = 0
+                ' The stored Origen is the currently selected category.
+                _currentAnswerId = _selectedCategoryId
+
+                ' A Tag of 0 marks a record not yet saved, so it is inserted under a new ID. Any
+                ' other Tag updates the existing row whose Numero equals it.
+                If txtIdAudio.Tag = 0 Then
+                    numero = ObtenerMaximoRespuestaAltavoz()
+                    ' Single quotes are doubled so text containing apostrophes stays inside its
+                    ' SQL literal. The date is written in the current culture's "G" format.
+                    comando = "insert into " & tab & "(ID,Origen, Fecha, Valor, RefSup, Boton, TiposPrograma, Mensaje, TextoAudio) Values(" & numero & "," & _currentAnswerId & ",'" & DateTime.Now.ToString("G") & "'," & valor & ",'" & cadenaID & "','" & cmbBoton.Text.Replace("'", "''") & "','" & cmbTipoPrograma.Text.Replace("'", "''") & "','" & txtMensaje.Text.Replace("'", "''") & "','" & txtTextoAudio.Text.Replace("'", "''") & "')"
+
+                Else
+                    numero = txtIdAudio.Tag
+                    comando = "update " & tab & " set TextoAudio='" & txtTextoAudio.Text.Replace("'", "''") & "', Valor=" & valor & ", Origen='" & _currentAnswerId & "', RefSup='" & cadenaID & "', Boton='" & cmbBoton.Text.Replace("'", "''") & "', Mensaje='" & txtMensaje.Text.Replace("'", "''") & "', TiposPrograma='" & cmbTipoPrograma.Text.Replace("'", "''") & "' where Numero=" & numero
                 End If
-                res = True
-                ' Storing the number in Tag makes the next save of this record an update, not
-                ' a second insert.
-                txtIdAudio.Text = numero
-                txtIdAudio.Tag = numero
-                LoadTreeData()
-                ' The tree is emptied and rebuilt so the saved record appears in its new
-                ' state.
-                trvAudios.Nodes.Clear()
-                LoadAudioNodes(2, Nothing)
-            End If
+
+
+                Using insertCmd As New SqliteCommand(comando, cn)
+                    If insertCmd.ExecuteNonQuery > 0 Then
+                        Dim idMensaje As Long
+                        ' Only a message that parses as a whole number repoints rows in
+                        ' _condicionArbol to the new number. Rows are matched on that ID and on the
+                        ' previous audio text kept in txtTextoAudio.Tag.
+                        If Long.TryParse(txtMensaje.Text, idMensaje) Then
+                            _database.GrabacionBD("update " & _condicionArbol & " set ID=" & numero & " where ID=" & idMensaje & " and  TextoAudio='" & Convert.ToString(txtTextoAudio.Tag).Replace("'", "''") & "'")
+                        End If
+                        res = True
+                        ' Storing the number in Tag makes the next save of this record an update, not
+                        ' a second insert.
+                        txtIdAudio.Text = numero
+                        txtIdAudio.Tag = numero
+                        LoadTreeData()
+                        ' The tree is emptied and rebuilt so the saved record appears in its new
+                        ' state.
+                        trvAudios.Nodes.Clear()
+                        LoadAudioNodes(2, Nothing)
+                    End If
+                End Using
+            End Using
         End If
 
         Return res
@@ -69,6 +71,7 @@ Partial Public Class frmAyuda
             Dim OleDA As New SqliteDataAdapter(cns, conex)
             Dim myTable As New DataTable
             Dim cant As Integer = OleDA.Fill(myTable)
+            conex.Dispose()
 
             Dim myDataReader As DataTableReader = myTable.CreateDataReader
 
@@ -99,6 +102,7 @@ Partial Public Class frmAyuda
             Dim adaptador As New SqliteDataAdapter(cadena, conex)
             Dim myTable As New DataTable
             Dim examen As Integer = adaptador.Fill(myTable)
+            conex.Dispose()
 
             Dim myDataReader As DataTableReader = myTable.CreateDataReader
             If myDataReader.Read Then
@@ -156,18 +160,19 @@ Partial Public Class frmAyuda
     End Sub
     Public Sub ReproducirTexto(_texto As String)
 
-        Dim vozSintetizada As Speech.Synthesis.SpeechSynthesizer = New Speech.Synthesis.SpeechSynthesizer
-        ' SelectVoice throws if no installed voice has this name.
-        vozSintetizada.SelectVoice("Microsoft Helena Desktop")
-        If cmbVelocidad.Text.Length > 0 Then
-            ' SpeechSynthesizer.Rate accepts -10 to 10. CInt throws if the combo text is not
-            ' numeric.
-            vozSintetizada.Rate = (CInt(cmbVelocidad.Text))
-        End If
+        Using vozSintetizada As Speech.Synthesis.SpeechSynthesizer = New Speech.Synthesis.SpeechSynthesizer
+            ' SelectVoice throws if no installed voice has this name.
+            vozSintetizada.SelectVoice("Microsoft Helena Desktop")
+            If cmbVelocidad.Text.Length > 0 Then
+                ' SpeechSynthesizer.Rate accepts -10 to 10. CInt throws if the combo text is not
+                ' numeric.
+                vozSintetizada.Rate = (CInt(cmbVelocidad.Text))
+            End If
 
 
-        ' Speak is synchronous, so the form is blocked until the whole text has been spoken.
-        vozSintetizada.Speak(_texto)
+            ' Speak is synchronous, so the form is blocked until the whole text has been spoken.
+            vozSintetizada.Speak(_texto)
+        End Using
 
 
     End Sub

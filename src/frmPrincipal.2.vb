@@ -287,9 +287,9 @@ Partial Public Class frmPrincipal
 
                 vTxtsql = EmbeddedStringReader.ReadString(11096) & CStr(vCodArbolRegeneracion) & EmbeddedStringReader.ReadString(11111)
                 ' Mid is 1-based and returns only the characters that remain, so the final chunk
-                ' can be shorter than Lenght_Cortes_Respuesta. Trim drops spaces at each chunk's
-                ' edges before it is stored.
-                vTxtsql = vTxtsql & EmbeddedStringReader.ReadString(11114) & Replace(Trim(Mid(vRespuesta, Lenght_Cortes_Respuesta * i + EmbeddedDataReader.ReadInt32(11012), Lenght_Cortes_Respuesta)), "'", "''") & EmbeddedStringReader.ReadString(11111)
+                ' can be shorter than Lenght_Cortes_Respuesta. Spaces at each chunk's edges are kept,
+                ' so the joined chunks give the answer back.
+                vTxtsql = vTxtsql & EmbeddedStringReader.ReadString(11114) & Replace(Mid(vRespuesta, Lenght_Cortes_Respuesta * i + EmbeddedDataReader.ReadInt32(11012), Lenght_Cortes_Respuesta), "'", "''") & EmbeddedStringReader.ReadString(11111)
 
                 ' Each chunk row stores a position derived from the loop index, so chunks sharing
                 ' one id keep their order.

@@ -98,7 +98,7 @@ Partial Public Class frmPrincipal
             With gridRespuestas.Rows(gridRespuestas.Rows.GetLastRow(0))
                 .Cells("indice").Value = indice
                 .Cells("IDRespuesta").Value = indicePregunta
-                .Cells("PREGUNTA").Value = nombreImagen
+                .Cells("PREGUNTA").Value = lector.Item("DESCRIPCION_PREGUNTA")
                 .Cells("DESCRIPCION").Value = nombreImagen
                 .Cells("responsable").Value = IDRespuesta
                 .Cells("Estado").Style.BackColor = frLeyendaPregunta.BackColor
@@ -128,7 +128,7 @@ Partial Public Class frmPrincipal
                 With gridRespuestas.Rows(gridRespuestas.Rows.Add())
                     .Cells("indice").Value = indice
                     .Cells("IDRespuesta").Value = indicePregunta
-                    .Cells("PREGUNTA").Value = nombreImagen
+                    .Cells("PREGUNTA").Value = lector.Item("DESCRIPCION_PREGUNTA")
                     .Cells("DESCRIPCION").Value = nombreImagen
                     .Cells("responsable").Value = IDRespuesta
                     .Cells("Estado").Style.BackColor = frLeyendaPregunta.BackColor
@@ -177,7 +177,7 @@ Partial Public Class frmPrincipal
         Dim lector As DataTableReader = _database.ConsultaBD_DataTableReader(sentencia)
         While lector.Read
             indicePregunta = lector.Item("IDPREGUNTA")
-            IDPregunta = lector.Item("IDPREGUNTA")
+            IDPregunta = lector.Item(4)
             nombreImagen = lector.Item("NOMBRE_ARCHIVO")
             Dim nFila = gridPreguntas.Rows.Add()
             With gridPreguntas.Rows(nFila)

@@ -16,7 +16,7 @@ Partial Public Class frmPrincipal
             Else
                 If gridRespuestas.Rows(e.RowIndex).Cells("colRespuesta").Value.ToString <> "" Then
                     lblMensajeEnviado.Visible = True
-                    _showHelpHints = True
+                    _showHelpHints = txtRespuestaCliente.Text.Length > 1
                     If txtRespuestaCliente.Text.Length > 1 Then
                         Select Case MsgBox("¿Quieres concatenar esta respuesta con la escrita anteriormente?", MsgBoxStyle.YesNo, "Ejemplo Software")
                             Case MsgBoxResult.No

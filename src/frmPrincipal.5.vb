@@ -67,7 +67,6 @@ Partial Public Class frmPrincipal
             miConsulta = miConsulta & " WHERE empresa = " & _database.idCliente
             If _database.tienda > 0 Then miConsulta = miConsulta & " AND tienda = " & _database.tienda
         End If
-        miConsulta = miConsulta & " ORDER BY preguntas_id, id"
 
         ' The inner query finds questions whose keywords contain the typed text; the outer query
         ' then returns every answer row of those questions. Doubling single quotes keeps the typed
@@ -102,7 +101,7 @@ Partial Public Class frmPrincipal
 
             i = gridRespuestas.Rows.Add
 
-            Dim row As DataGridViewRow = gridRespuestas.Rows(gridRespuestas.Rows.GetLastRow(DataGridViewElementStates.Displayed))
+            Dim row As DataGridViewRow = gridRespuestas.Rows(gridRespuestas.Rows.Count - 1)
             row.Cells(0).Value = respuesta
             row.Cells(1).Value = preguntaAnt
             row.Cells(2).Value = claves
@@ -122,7 +121,7 @@ Partial Public Class frmPrincipal
 
                 i = gridRespuestas.Rows.Add
 
-                Dim row As DataGridViewRow = gridRespuestas.Rows(gridRespuestas.Rows.GetLastRow(DataGridViewElementStates.Displayed))
+                Dim row As DataGridViewRow = gridRespuestas.Rows(gridRespuestas.Rows.Count - 1)
                 row.Cells(0).Value = ""
                 row.Cells(1).Value = preguntaAnt
                 row.Cells(2).Value = respuesta_anterior
@@ -139,7 +138,7 @@ Partial Public Class frmPrincipal
                 respuesta = respuesta + 1
 
                 gridRespuestas.Rows.Add()
-                Dim row1 As DataGridViewRow = gridRespuestas.Rows(gridRespuestas.Rows.GetLastRow(DataGridViewElementStates.Displayed))
+                Dim row1 As DataGridViewRow = gridRespuestas.Rows(gridRespuestas.Rows.Count - 1)
                 row1.Cells(0).Value = respuesta
                 row1.Cells(1).Value = preguntaAnt
                 row1.Cells(2).Value = claves
@@ -151,11 +150,11 @@ Partial Public Class frmPrincipal
             End If
         End While
 
-        ' The last question's answer is only flushed here, and only when it is longer than 5
-        ' characters. With no results it stays empty and no row is added.
-        If respuesta_anterior.Length > 5 Then
+        ' The last question's answer is only flushed here. With no results it stays empty and no
+        ' row is added.
+        If respuesta_anterior.Length > 0 Then
             i = gridRespuestas.Rows.Add
-            Dim row1 As DataGridViewRow = gridRespuestas.Rows(gridRespuestas.Rows.GetLastRow(DataGridViewElementStates.Displayed))
+            Dim row1 As DataGridViewRow = gridRespuestas.Rows(gridRespuestas.Rows.Count - 1)
             row1.Cells(0).Value = ""
             row1.Cells(1).Value = preguntaAnt
             row1.Cells(2).Value = respuesta_anterior

@@ -63,6 +63,13 @@ Public Class AyudaTests
         Next
         Assert.AreSame(ventana.frTextoAudio, ventana.cmdEnviarRespuestaTexto.Parent)
         Assert.AreEqual("1234567", String.Concat({ventana.Button24, ventana.Button26, ventana.Button29, ventana.Button30, ventana.Button31, ventana.Button32, ventana.Button33}.Select(Function(b) b.Tag)))
+
+        ' A client whose records hold no e-mail loads with an empty address.
+        Sql("INSERT INTO clientes (id, Codigo, Nombre) VALUES (6, 78, 'Luis')")
+        Sql("INSERT INTO ClientesTelefonos (Codigo, telefono) VALUES (78, '601')")
+        Dim otra As frmAyuda = Nueva(78)
+        otra.Show()
+        Assert.AreEqual(" | Cliente: Luis", otra.txtEmail.Text & " | " & otra.lblNomCliente.Text)
     End Sub
 
     <Test>
@@ -85,6 +92,18 @@ Public Class AyudaTests
         Dim correo As String = File.ReadAllText(Directory.GetFiles(Path.Combine(Carpeta, "Correo"), "*.eml").Single())
         StringAssert.Contains("To: ana@example.com", correo)
         StringAssert.Contains("Subject: Cnt: ana@example.com", correo)
+        StringAssert.Contains("No imprime" & vbCrLf & vbCrLf & "Reinicie la impresora", correo)
+    End Sub
+
+    <Test>
+    Public Sub EnviaLaRespuestaAlClienteSinNombreCargado()
+        Dim ventana As frmAyuda = Abrir()
+        ventana.txtEmail.Text = "ana@example.com"
+        ventana.txtPreguntaCliente.Text = "No imprime"
+        ventana.txtRespuestaCliente.Text = "Reinicie la impresora"
+        Pulsar(ventana.cmdEnviar)
+        Dim correo As String = File.ReadAllText(Directory.GetFiles(Path.Combine(Carpeta, "Correo"), "*.eml").Single())
+        StringAssert.Contains("Subject: Hola ana@example.com", correo)
         StringAssert.Contains("No imprime" & vbCrLf & vbCrLf & "Reinicie la impresora", correo)
     End Sub
 

@@ -85,10 +85,11 @@ Public Class NodosTests
         Return f
     End Function
 
-    ''' <summary>Saving the tree (Yes) ends at dr("") of incluirNodosArbol, an empty literal of the given code.</summary>
+    ''' <summary>Saving the tree (Yes) ends at dr("") of incluirNodosArbol, an empty literal of the given code.
+    ''' A link node's kind follows its own keys (hidden, so empty here), not the employee's.</summary>
     <Test>
     Public Sub PermisosLlenaElArbolDelEmpleadoYSinConfirmarNoGraba()
-        For Each caso In {({"Tablas", "Seleccionar"}), ({"Ventas", "TablaGeneral"})}
+        For Each caso In {({"Tablas", "TablaGeneral"}), ({"Ventas", "TablaGeneral"})}
             Dim f = Ayuda(caso(0))
             Responder(Sub() f.Button1.PerformClick(), "No")
             Dim nodos As Integer = f.trvPermisos.GetNodeCount(True)

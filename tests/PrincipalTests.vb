@@ -82,7 +82,8 @@ Public Class PrincipalTests
         Guardar()
         Abrir()
         Elegir(1)
-        Assert.AreEqual("Reinicie el equipo", ventana.txtRespuestaCliente.Text.Trim())
+        Assert.AreEqual("Reinicie el equipo", ventana.txtRespuestaCliente.Text)
+        Assert.AreEqual(10L, ventana.txtRespuestaCliente.Tag)
         Assert.AreEqual("impresora", ventana.txtPreguntaCliente.Text)
         Assert.AreEqual(7L, ventana.txtPreguntaCliente.Tag)
         Elegir(3, "Yes")
@@ -159,10 +160,12 @@ Public Class PrincipalTests
         PulsarCelda(ventana.gridPreguntas, ventana.gridPreguntas.Columns("Descripcion").Index, 2)
         Assert.AreEqual("hace ruido", ventana.txtPreguntaCliente.Text)
         Assert.AreEqual(9L, ventana.txtPreguntaCliente.Tag)
+        Sql("INSERT INTO Problemas_historial_solucion (codigo) VALUES (2)")
         PulsarCelda(ventana.gridPreguntas, ventana.gridPreguntas.Columns("Eliminar_1").Index, 1)
         Assert.IsTrue(ventana.frEliminar.Visible)
         StringAssert.StartsWith("sin toner He obtenido", ventana.lblDescripcion.Text)
         ventana.cmdEliminarProveedor.PerformClick()
         Assert.AreEqual("7,9", Codigos("Problemas"))
+        Assert.AreEqual("10,20", Codigos("Problemas_historial_solucion"))
     End Sub
 End Class
