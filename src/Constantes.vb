@@ -34,7 +34,7 @@ Public Module Constantes
     Public Const cv_video As String = "Video"
     Public ReadOnly cont_url As String = ConfigurationManager.AppSettings("UrlContenidos")
 
-    ' Attachments, listings, mails and the history grid (frmAyuda.14.vb).
+    ' Attachments, listings, mails and the history grid (frmAyuda.Listado.vb).
     Public ReadOnly titulo As String = Utilidades.Configuracion.Titulo
     Public Const conArbCarg As String = "Programa del nodo actualizado correctamente."
     Public Const conArbNoSel As String = "Seleccione antes un nodo del árbol."

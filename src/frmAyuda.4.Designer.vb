@@ -1,4 +1,0 @@
-Partial Class frmAyuda
-    Inherits System.Windows.Forms.Form
-
-End Class
