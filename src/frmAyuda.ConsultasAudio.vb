@@ -18,8 +18,8 @@ Partial Public Class frmAyuda
     End Sub
 
     Public Sub CargarGridConsultas()
-        Dim dt As DataTable = DataTableCache.Table
-        Dim connection As SqliteConnection = OleDbConnectionCache.Connection
+        Dim dt As DataTable
+        Dim connection As SqliteConnection = Nothing
         ' The same fragment is read in EliminarAudio, so loading and deleting use the same source
         ' text.
         Dim SqlSelectStr As String = EmbeddedStringReader.ReadString(29719)
@@ -102,7 +102,7 @@ Partial Public Class frmAyuda
                 Dim cadena As String = nombreCategoria
                 ' When the marker is present, only one segment of the split is kept as the name.
                 ' That index must exist in the split result or this throws.
-                Dim separadores As Char() = CharArrayFactory.NewCharArray(EmbeddedDataReader.ReadInt32(7492))
+                Dim separadores As Char() = New Char(EmbeddedDataReader.ReadInt32(7492)) {}
                 separadores(EmbeddedDataReader.ReadInt32(7496)) = ChrW(EmbeddedDataReader.ReadInt32(7500))
                 nombreCategoria = cadena.Split(separadores)(EmbeddedDataReader.ReadInt32(7504))
             End If
@@ -149,10 +149,10 @@ Partial Public Class frmAyuda
             If fr.ShowDialog() = EmbeddedDataReader.ReadInt32(7532) Then
                 LoadTreeData()
                 Me.trvAudios.Nodes.Clear()
-                LoadAudioNodes(EmbeddedDataReader.ReadInt32(7536), TreeNodeCache.Node)
+                LoadAudioNodes(EmbeddedDataReader.ReadInt32(7536), Nothing)
             End If
         Else
-            Dim resultado As MsgBoxResult = MsgBox(EmbeddedStringReader.ReadString(11059), CType(EmbeddedDataReader.ReadInt32(7540), MsgBoxStyle), ObjectCache.Item)
+            MsgBox(EmbeddedStringReader.ReadString(11059), CType(EmbeddedDataReader.ReadInt32(7540), MsgBoxStyle))
 
 
         End If
@@ -174,7 +174,7 @@ Partial Public Class frmAyuda
 
                 If resultado = EmbeddedDataReader.ReadInt32(7552) Then
                     If EliminarAudio(idAudioGRID) Then
-                        MsgBox(EmbeddedStringReader.ReadString(31662), CType(EmbeddedDataReader.ReadInt32(7556), MsgBoxStyle), ObjectCache.Item)
+                        MsgBox(EmbeddedStringReader.ReadString(31662), CType(EmbeddedDataReader.ReadInt32(7556), MsgBoxStyle))
                         ' After a delete the panel is placed at Label10, not at lblNomArbol as in
                         ' ShowConsultasPanel. The grid is then reloaded so the deleted row
                         ' disappears.
@@ -183,7 +183,7 @@ Partial Public Class frmAyuda
                         frConsultasAudio.BringToFront()
                         CargarGridConsultas()
                     Else
-                        MsgBox(EmbeddedStringReader.ReadString(31709), CType(EmbeddedDataReader.ReadInt32(7564), MsgBoxStyle), ObjectCache.Item)
+                        MsgBox(EmbeddedStringReader.ReadString(31709), CType(EmbeddedDataReader.ReadInt32(7564), MsgBoxStyle))
                     End If
                 End If
 
@@ -194,10 +194,10 @@ Partial Public Class frmAyuda
 
                 LoadProgramData()
                 trvEnlaces.Nodes.Clear()
-                LoadLinkNodes(EmbeddedDataReader.ReadInt32(7568), TreeNodeCache.Node)
+                LoadLinkNodes(EmbeddedDataReader.ReadInt32(7568), Nothing)
                 LoadTreeData()
                 Me.trvAudios.Nodes.Clear()
-                LoadAudioNodes(EmbeddedDataReader.ReadInt32(7572), TreeNodeCache.Node)
+                LoadAudioNodes(EmbeddedDataReader.ReadInt32(7572), Nothing)
                 Me.txtIdAudio.Text = CStr(idAudioGRID)
                 Me.txtIdAudio.Tag = idAudioGRID
                 Me.Label11.Text = CStr(idAudioGRID)
@@ -252,7 +252,7 @@ Partial Public Class frmAyuda
     Public Function EliminarAudio(idAudio As Integer) As Boolean
         Dim borrado As Boolean = EmbeddedDataReader.ReadInt32(7592) <> 0
 
-        Dim connection As SqliteConnection = OleDbConnectionCache.Connection
+        Dim connection As SqliteConnection = Nothing
         Dim SqlSelectStr As String = EmbeddedStringReader.ReadString(29719)
 
         ' If the connection does not open, the starting value of borrado is returned and nothing
@@ -268,7 +268,7 @@ Partial Public Class frmAyuda
                     If command1.ExecuteNonQuery > EmbeddedDataReader.ReadInt32(7596) Then
                         ' The parts are joined in array order, so the index values decide the text of the
                         ' statement.
-                        Dim partes As String() = StringArrayFactory.NewStringArray(EmbeddedDataReader.ReadInt32(7600))
+                        Dim partes As String() = New String(EmbeddedDataReader.ReadInt32(7600)) {}
                         partes(EmbeddedDataReader.ReadInt32(7604)) = EmbeddedStringReader.ReadString(13354)
                         partes(EmbeddedDataReader.ReadInt32(7608)) = Me._condicionArbol
                         partes(EmbeddedDataReader.ReadInt32(7612)) = EmbeddedStringReader.ReadString(30288)
@@ -294,9 +294,9 @@ Partial Public Class frmAyuda
 
     Private Function ApplyGridFilter(stringToSearch As String, columName As String) As Integer
         Dim numero As Integer
-        ' Until the grid has been loaded, the binding source still holds the cached object. In
-        ' that case no filter is applied and the stored count is returned.
-        If _bindingEnlaces.DataSource Is ObjectCache.Item Then
+        ' Until the grid has been loaded, the binding source has no data source. In that case no
+        ' filter is applied and the stored count is returned.
+        If _bindingEnlaces.DataSource Is Nothing Then
             numero = EmbeddedDataReader.ReadInt32(7636)
         Else
             Try
@@ -308,7 +308,7 @@ Partial Public Class frmAyuda
                     ' Column names are compared case-sensitively. A name that matches neither
                     ' branch also leaves the filter empty.
                     If StrComp(columName, EmbeddedStringReader.ReadString(3538), CompareMethod.Binary) = EmbeddedDataReader.ReadInt32(7648) Then
-                        Dim partes As String() = StringArrayFactory.NewStringArray(EmbeddedDataReader.ReadInt32(7652))
+                        Dim partes As String() = New String(EmbeddedDataReader.ReadInt32(7652)) {}
                         partes(EmbeddedDataReader.ReadInt32(7656)) = EmbeddedStringReader.ReadString(31896)
                         ' The search text goes into the filter expression without changes. Input
                         ' that makes the expression invalid throws and ends in the catch.

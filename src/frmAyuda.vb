@@ -34,7 +34,7 @@ Partial Public Class frmAyuda
     ''' time.
     ''' </summary>
     Private Sub OnFormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        _instance = HelpFormCache.Help
+        _instance = Nothing
     End Sub
 
     Private Sub OnCloseClick(sender As Object, e As EventArgs) Handles cmdSalir.Click
@@ -67,11 +67,11 @@ Partial Public Class frmAyuda
         ClearFields()
         If _codigoCliente > EmbeddedDataReader.ReadInt32(5668) Then LoadClientInfo()
         LoadProgramData()
-        LoadLinkNodes(EmbeddedDataReader.ReadInt32(5672), TreeNodeCache.Node)
+        LoadLinkNodes(EmbeddedDataReader.ReadInt32(5672), Nothing)
         LoadTreeData()
         ' LoadAudioNodes reads _audioData, which LoadProgramData does not fill, so it must already
         ' hold the table by this point.
-        LoadAudioNodes(EmbeddedDataReader.ReadInt32(5676), TreeNodeCache.Node)
+        LoadAudioNodes(EmbeddedDataReader.ReadInt32(5676), Nothing)
         ResetView()
         ' This is taken after the layout steps above, so it holds the text box's final position.
         _dragStartPoint = txtRespuestaCliente.Location
@@ -130,9 +130,8 @@ Partial Public Class frmAyuda
             ' These columns are parsed without a null check. A DBNull in any of them throws a
             ' FormatException.
             nodo.Tag = New Categoria(Integer.Parse(fila(EmbeddedStringReader.ReadString(7265)).ToString()), Integer.Parse(fila(EmbeddedStringReader.ReadString(7187)).ToString()), fila(EmbeddedStringReader.ReadString(7242)).ToString().Trim(), Integer.Parse(fila(EmbeddedStringReader.ReadString(7288)).ToString()), Integer.Parse(fila(EmbeddedStringReader.ReadString(7305)).ToString()), idRelacion, idAdjunto, Integer.Parse(fila(EmbeddedStringReader.ReadString(3553)).ToString()), Integer.Parse(fila(EmbeddedStringReader.ReadString(7328)).ToString()))
-            ' This is a reference test against the sentinel node. A match means the node belongs
-            ' at the root of the TreeView.
-            If nodoPadre Is TreeNodeCache.Node Then
+            ' A node without a parent node belongs at the root of the TreeView.
+            If nodoPadre Is Nothing Then
                 trvEnlaces.Nodes.Add(nodo)
             Else
                 nodoPadre.Nodes.Add(nodo)
@@ -248,7 +247,7 @@ Partial Public Class frmAyuda
             ' the relation id after the name.
             nodo.Text = fila(EmbeddedStringReader.ReadString(7242)).ToString().Trim() & EmbeddedStringReader.ReadString(9257) & CStr(idRelacion)
             nodo.Tag = New Categoria(Integer.Parse(fila(EmbeddedStringReader.ReadString(7265)).ToString()), Integer.Parse(fila(EmbeddedStringReader.ReadString(7187)).ToString()), fila(EmbeddedStringReader.ReadString(7242)).ToString().Trim(), Integer.Parse(fila(EmbeddedStringReader.ReadString(7288)).ToString()), Integer.Parse(fila(EmbeddedStringReader.ReadString(7305)).ToString()), idRelacion, EmbeddedDataReader.ReadInt32(5796), EmbeddedDataReader.ReadInt32(5800), EmbeddedDataReader.ReadInt32(5804))
-            If nodoPadre Is TreeNodeCache.Node Then
+            If nodoPadre Is Nothing Then
                 trvAudios.Nodes.Add(nodo)
             Else
                 nodoPadre.Nodes.Add(nodo)

@@ -18,7 +18,7 @@ Partial Public Class frmPrincipal
     End Sub
 
     Private Sub HandleFormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
-        _activeInstance = PrincipalFormCache.Principal
+        _activeInstance = Nothing
     End Sub
 
     Private Sub HandleCloseClick(sender As Object, e As EventArgs) Handles cmdSalir.Click
@@ -161,7 +161,7 @@ Partial Public Class frmPrincipal
         ' button as sender.
         If e.KeyChar = System.Convert.ToChar(EmbeddedDataReader.ReadInt32(10924)) Then
 
-            OnSearchTextChanged(cmdBuscarRespuesta, EventArgsCache.Arguments)
+            OnSearchTextChanged(cmdBuscarRespuesta, EventArgs.Empty)
         End If
     End Sub
 
@@ -258,7 +258,7 @@ Partial Public Class frmPrincipal
         ' it hides the edit panels and resets the flag, so these two steps must stay in this
         ' order.
         If _confirmDeletes Then LoadAllAnswers()
-        HandleCancelClick(cmdCancelar, EventArgsCache.Arguments)
+        HandleCancelClick(cmdCancelar, EventArgs.Empty)
     End Sub
 
     Private Sub SaveAnswerInChunks(vRespuesta As String, vCodArbolRegeneracion As Long)
@@ -310,10 +310,10 @@ Partial Public Class frmPrincipal
             If txtRespuesta.Text.Length > EmbeddedDataReader.ReadInt32(11032) Then
                 ValidadoPreguntaRespuesta = EmbeddedDataReader.ReadInt32(11036) <> 0
             Else
-                Dim mensaje As MsgBoxResult = MsgBox(EmbeddedStringReader.ReadString(38349), CType(EmbeddedDataReader.ReadInt32(11040), MsgBoxStyle), ObjectCache.Item)
+                MsgBox(EmbeddedStringReader.ReadString(38349), CType(EmbeddedDataReader.ReadInt32(11040), MsgBoxStyle))
             End If
         Else
-            Dim mensaje As MsgBoxResult = MsgBox(EmbeddedStringReader.ReadString(38414), CType(EmbeddedDataReader.ReadInt32(11044), MsgBoxStyle), ObjectCache.Item)
+            MsgBox(EmbeddedStringReader.ReadString(38414), CType(EmbeddedDataReader.ReadInt32(11044), MsgBoxStyle))
         End If
 
         Return ValidadoPreguntaRespuesta
