@@ -3,7 +3,7 @@ Public Module CorreoElectronico
     ''' <summary>
     ''' The e-mail check of the send buttons: the address holds a letter, then '@', then a '.'.
     ''' </summary>
-    Public Function ContainsPositiveAmount(texto As String) As Boolean
+    Public Function EsCorreoValido(texto As String) As Boolean
         Return texto Like "*[A-Za-z]*@*.*"
     End Function
 End Module

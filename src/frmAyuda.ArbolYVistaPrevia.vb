@@ -54,7 +54,7 @@ Partial Public Class frmAyuda
 
         For Each n As TreeNode In trvPermisos.Nodes
 
-            idNodo = incluirNodosArbol()
+            idNodo = nuevoIdArbol()
             n.Tag = idNodo
             idNodoPadre = idNodo
 
@@ -81,7 +81,7 @@ Partial Public Class frmAyuda
 
             For Each t As TreeNode In n.Nodes
 
-                idNodo = incluirNodosArbol()
+                idNodo = nuevoIdArbol()
                 t.Tag = idNodo
 
                 Dim consulta = "insert into arbol (id, padre, posicion,nombre,nodo_original) values (" + CStr(idNodo) + "," + CStr(idNodoPadre) + ",0,'" + t.Text.Replace("'", "''") + "'," + CStr(0) + ")"
@@ -95,7 +95,7 @@ Partial Public Class frmAyuda
     ''' Each call reads max(id) again, so each insert must finish before the next call or two nodes
     ''' get the same id. With max(id) 41, the next node gets 42.
     ''' </summary>
-    Private Function incluirNodosArbol() As Long
+    Private Function nuevoIdArbol() As Long
         Dim maxId As Long = 0
         Dim consulta As String = "select max(id) from arbol"
         Dim dr As DataTableReader = _database.ConsultaBD_DataTableReader(consulta)
@@ -205,7 +205,7 @@ Partial Public Class frmAyuda
         trvAudios.Nodes.Clear()
         LoadAudioNodes(0, Nothing)
 
-        LoadShipmentHistory()
+        LoadSendHistory()
 
 
     End Sub

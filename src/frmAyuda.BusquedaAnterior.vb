@@ -266,7 +266,7 @@ Partial Public Class frmAyuda
         sqlDat.Fill(_categoriesDataSet, "paternidadAnterior")
     End Sub
 
-    Private Sub OnSearchKeyPress2(sender As Object, e As KeyPressEventArgs) Handles TextBox1.KeyPress
+    Private Sub OnPreviousSearchKeyPress(sender As Object, e As KeyPressEventArgs) Handles TextBox1.KeyPress
         ' Enter starts the same search as the button.
         If e.KeyChar = Convert.ToChar(Keys.Return) Then
             RunAnteriorSearch(Button10, Nothing)

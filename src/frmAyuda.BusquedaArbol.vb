@@ -166,7 +166,7 @@ Partial Public Class frmAyuda
         sender.BackColor = Color.White
     End Sub
 
-    Private Sub OnSearchKeyPress3(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles txtBuscar.KeyPress
+    Private Sub OnTreeSearchKeyPress(ByVal sender As Object, ByVal e As KeyPressEventArgs) Handles txtBuscar.KeyPress
         If (e.KeyChar = Convert.ToChar(Keys.Enter)) Then
             SearchTreeByText(cmdBuscar, EventArgs.Empty)
         End If

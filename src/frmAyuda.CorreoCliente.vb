@@ -3,7 +3,7 @@ Partial Public Class frmAyuda
 
     Private Sub OnSendEmailClick(sender As Object, e As EventArgs) Handles cmdEnviar.Click
 
-        If ContainsPositiveAmount(txtEmail.Text) = True Then
+        If EsCorreoValido(txtEmail.Text) = True Then
             Dim ue As New EnvioEmail.EnviarCorreo(_database, _utilities)
             Dim NombreCliente() As String
             NombreCliente = Split(lblNomCliente.Text, " ")
@@ -29,7 +29,7 @@ Partial Public Class frmAyuda
             lblConsultaCliente.Text = ""
             ClearFields()
             ' Reloaded after clearing so the list includes the sending just recorded.
-            LoadShipmentHistory()
+            LoadSendHistory()
             lblMensajeEnviado.Visible = CBool(1)
         Else
             Dim sMensaje As MsgBoxResult = MsgBox("El direción de correo no tiene el formato adecuado." & vbCrLf &
@@ -84,7 +84,7 @@ Partial Public Class frmAyuda
             lblNomCliente.Tag = dtr("id")
             Label5.Visible = CBool(1)
 
-            LoadShipmentHistory()
+            LoadSendHistory()
         Else
             lblNomCliente.Text = "Cliente " & vbCrLf & "NO Localizado..."
             lblNomCliente.Tag = 0
@@ -125,7 +125,7 @@ Partial Public Class frmAyuda
         sender.BackColor = Color.White
     End Sub
 
-    Private Sub ToggleEmailMode(sender As Object, e As EventArgs) Handles txtEmail.TextChanged
+    Private Sub OnEmailTextChanged(sender As Object, e As EventArgs) Handles txtEmail.TextChanged
         _hasCliente = CBool(1)
         lblMensajeEnviado.Visible = CBool(0)
 

@@ -5,7 +5,7 @@ Imports Microsoft.VisualBasic.FileIO
 Partial Public Class frmAyuda
     Inherits System.Windows.Forms.Form
 
-    Private Sub SaveAndUploadRecord(sender As Object, e As EventArgs) Handles Button23.Click
+    Private Sub SaveNodeProgram(sender As Object, e As EventArgs) Handles Button23.Click
         If lblIdPadre.Tag > 0 Then
             Dim comando As String = "UPDATE arbol SET " & Replace(_audioPath, "'", "''") & Posicion & cbPrograma.SelectedIndex & ProgramaArbol & cbTipoPrograma.SelectedIndex & "WHERE Idarbol=" & lblIdPadre.Tag
             _database.GrabacionBD(comando)
@@ -164,7 +164,7 @@ Partial Public Class frmAyuda
             If e.ColumnIndex = gridHistEnvios.Columns(iBorrar).Index Then
                 If MsgBox(confirmBorr, vbYesNo Or vbQuestion, titulo) = MsgBoxResult.Yes Then
                     _database.Delete_BD_Local(tablaArbol, columIdArbol & igualdad & gridHistEnvios.Rows(e.RowIndex).Cells(colIdArb3).Value)
-                    Call LoadShipmentHistory()
+                    Call LoadSendHistory()
                 End If
             End If
         End If

@@ -127,7 +127,7 @@ Partial Public Class frmAyuda
 
     End Sub
 
-    Private Sub OpenHelpFile(sender As Object, e As EventArgs)
+    Private Sub OpenMaterialEditor(sender As Object, e As EventArgs)
         ' The file is checked first, so a missing editor shows a message instead of failing in
         ' Process.Start.
         If File.Exists(Application.StartupPath & "\EditarMaterial.exe") Then
@@ -144,9 +144,9 @@ Partial Public Class frmAyuda
 
     End Sub
 
-    Private Function HasAmountAboveLimit(Respuesta As String) As Boolean
+    Private Function HasProgramLabel(Respuesta As String) As Boolean
 
-        HasAmountAboveLimit = False
+        HasProgramLabel = False
 
         ' Texts of 5 characters or fewer, or without a colon, return False.
         If Respuesta.Length > 5 Then
@@ -157,7 +157,7 @@ Partial Public Class frmAyuda
                     ' Nomina", 7 characters, so True. "Programa AB: x" gives " AB", 3 characters,
                     ' so False.
                     If Trim(Split(respuestasplitaux, "Programa")(1).Length) > 4 Then
-                        HasAmountAboveLimit = True
+                        HasProgramLabel = True
                     End If
                 End If
             End If

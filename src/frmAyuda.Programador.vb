@@ -3,7 +3,7 @@ Partial Public Class frmAyuda
 
 #Region "Programador"
 
-    Private Sub SubmitQuestion2(sender As Object, e As EventArgs) Handles btnModifcarPregunta.Click
+    Private Sub OnModifyQuestionClick(sender As Object, e As EventArgs) Handles btnModifcarPregunta.Click
         ' A selected node's Tag holds its id, and an empty Tag counts as no selection, so only a
         ' positive id reaches the update.
         If lblIdPadre.Tag > 0 Then

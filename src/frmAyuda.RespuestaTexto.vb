@@ -7,7 +7,7 @@ Imports System.Speech
 Partial Public Class frmAyuda
     Inherits System.Windows.Forms.Form
 
-    Private Sub SearchMessageClick(sender As Object, e As EventArgs) Handles txtBuscaMensaje.TextChanged
+    Private Sub OnSearchMessageChanged(sender As Object, e As EventArgs) Handles txtBuscaMensaje.TextChanged
         ApplyGridFilter(txtBuscaMensaje.Text, EmbeddedResources.EmbeddedStringReader.ReadString(3538))
     End Sub
 
@@ -17,7 +17,7 @@ Partial Public Class frmAyuda
     ''' The update only runs while the parent reference held in lblIdPadre.Tag is positive;
     ''' otherwise the user is asked to search again.
     ''' </summary>
-    Private Sub SendTextResponse(sender As Object, e As EventArgs) Handles cmdGrabarRespuestaTexto.Click
+    Private Sub SaveTextResponse(sender As Object, e As EventArgs) Handles cmdGrabarRespuestaTexto.Click
         If lblIdPadre.Tag > 0 Then
             ' A Tag of zero or less means a new answer, so an id is generated; a positive Tag
             ' means an existing answer is being overwritten.
@@ -139,7 +139,7 @@ Partial Public Class frmAyuda
     Private Sub SendEmailResponse(sender As Object, e As EventArgs) Handles cmdEnviarRespuestaTexto.Click
         ' When this check on the address fails, nothing is sent and focus returns to the address
         ' box.
-        If ContainsPositiveAmount(txtEmail.Text) = True Then
+        If EsCorreoValido(txtEmail.Text) = True Then
             Dim objetoEmail As New EnvioEmail.EnviarCorreo(_database, _utilities)
             ' Keeps the text before the first " / ". A label without that separator is used whole.
             Dim nombreCliente As String = Split(lblNomCliente.Text, " / ")(0)
@@ -173,7 +173,7 @@ Partial Public Class frmAyuda
             lblConsultaCliente.Text = ""
             'ref: txtPreguntaCliente.Tag     refr: txtRespuestaCliente.Tag
             Call ClearFields()
-            Call LoadShipmentHistory()
+            Call LoadSendHistory()
             lblMensajeEnviado.Visible = True
             Call ClearFields()
             lblMensajeEnviado.Visible = False
@@ -271,7 +271,7 @@ Partial Public Class frmAyuda
         _selectionHandled = True
     End Sub
 
-    Private Sub HideAudioPanel(sender As Object, e As EventArgs) Handles Button20.Click
+    Private Sub HidePreviousAnswerPanel(sender As Object, e As EventArgs) Handles Button20.Click
         Panel4.Visible = False
     End Sub
 

@@ -3,7 +3,7 @@ Partial Public Class frmAyuda
 
     'PARA CREAR UN OBJETO DE LA CLASE ConexionBD Y UTILIZARLO PARA CONECTAR CON LAS BASES DE DATOS DE CONOCIMIENTO
 
-    Private Sub LoadShipmentHistory()
+    Private Sub LoadSendHistory()
         Dim sSQLRHistoricoEnvios As String
         sSQLRHistoricoEnvios = ""
         sSQLRHistoricoEnvios = "SELECT TIPO_DESTINATARIO, COD_DESTINATARIO, DESCRIPCION, FECHA, HORA, DIRECCION, COD_PREGUNTA, COD_RESPUESTA FROM [HistoricoEnvios] WHERE " & _audioPath & " = ''" & _audioPath & "'' " & _audioPath & " ( " & _audioPath & " ( DIRECCION = ''" & Replace(txtEmail.Text.Trim, "'", "''") & ""
@@ -29,9 +29,9 @@ Partial Public Class frmAyuda
     End Sub
 
     'Funcion que nos devuelve el siguiente codigo para insertar un historicoEnvios
-    Private Function GetOrCreateShipmentId() As Long
+    Private Function GetNextSendId() As Long
         'Valor de inicialización
-        GetOrCreateShipmentId = 1000
+        GetNextSendId = 1000
 
         'Busco el ultimo codigo insertado
         Dim sSQL As String
@@ -41,19 +41,19 @@ Partial Public Class frmAyuda
         Dim oTabla As DataTableReader
         oTabla = _database.ConsultaBD_DataTableReader(sSQL)
         If oTabla.Read() AndAlso Not IsDBNull(oTabla.Item("")) Then
-            GetOrCreateShipmentId = oTabla.Item("") + 1
+            GetNextSendId = oTabla.Item("") + 1
             'Actualizo en la BD el el ultimo Codigo para que en siguientes ocasiones no me vuelva a generar el mismo
-            Dim resultado As Integer = _database.Update_BD_Local("", " cod = '" & GetOrCreateShipmentId + 1 & "'", "COD_HISTENVIO")
+            Dim resultado As Integer = _database.Update_BD_Local("", " cod = '" & GetNextSendId + 1 & "'", "COD_HISTENVIO")
         Else
             'Si no hay datos me creo el nuevo preoducto partiendo de que el primero no va a existir
-            Dim resultado As Integer = _database.Insert_BD_Local("", " cod = '" & GetOrCreateShipmentId + 1 & "'", "")
+            Dim resultado As Integer = _database.Insert_BD_Local("", " cod = '" & GetNextSendId + 1 & "'", "")
         End If
     End Function
 
 
     Public Sub GuardarHistoricoEnvios(ByVal codDestinatario As Long, ByVal tipoDestinatario As String, ByVal direccion As String, ByVal descripcion As String, ByVal codEmpleado As Long, ByVal codPregunta As Long, ByVal codRespuesta As Long)
         'Necesito guardar el historico de envios
-        Dim mensaje As String = "Insert into HistoricoEnvios (COD_HISTENVIO, COD_DESTINATARIO, TIPO_DESTINATARIO, DIRECCION, FECHA, HORA, DESCRIPCION, COD_EMPLEADO, COD_PREGUNTA, COD_RESPUESTA) values (" & GetOrCreateShipmentId() & "'"
+        Dim mensaje As String = "Insert into HistoricoEnvios (COD_HISTENVIO, COD_DESTINATARIO, TIPO_DESTINATARIO, DIRECCION, FECHA, HORA, DESCRIPCION, COD_EMPLEADO, COD_PREGUNTA, COD_RESPUESTA) values (" & GetNextSendId() & "'"
         mensaje = mensaje & "" & codDestinatario & "'"
         mensaje = mensaje & "" & Replace(tipoDestinatario, "'", "''") & "'"
         mensaje = mensaje & "" & Replace(direccion, "'", "''") & "'"
@@ -123,7 +123,7 @@ Partial Public Class frmAyuda
 
     End Function
 
-    Private Sub OnFreeSoftCheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMelsarex.CheckedChanged
+    Private Sub OnMelsarexChecked(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles optMelsarex.CheckedChanged
         If _hasLoaded Then
             If optMelsarex.Checked Then
                 _previewMode = "Melsarex"
@@ -162,7 +162,7 @@ Partial Public Class frmAyuda
 
 
 #Region "Respuesta Borrar Nodo"
-    Private Sub OnMoveAnswerClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBorrarNodo.Click
+    Private Sub OnDeleteNodeClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBorrarNodo.Click
         If txtRespuestaCliente.Tag <= 0 Then
             If lblIdPadre.Tag > 0 Then
                 Dim resultado As MsgBoxResult = MsgBox("Seguro que deseas borrar el nodo ", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "Melsarex")

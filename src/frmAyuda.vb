@@ -75,7 +75,7 @@ Partial Public Class frmAyuda
         ResetView()
         ' This is taken after the layout steps above, so it holds the text box's final position.
         _dragStartPoint = txtRespuestaCliente.Location
-        If _codigoCliente > EmbeddedDataReader.ReadInt32(5680) Then LoadShipmentHistory()
+        If _codigoCliente > EmbeddedDataReader.ReadInt32(5680) Then LoadSendHistory()
     End Sub
 
     Public Sub CargarCombosEnlaces()

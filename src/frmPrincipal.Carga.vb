@@ -161,7 +161,7 @@ Partial Public Class frmPrincipal
         ' button as sender.
         If e.KeyChar = System.Convert.ToChar(EmbeddedDataReader.ReadInt32(10924)) Then
 
-            OnSearchTextChanged(cmdBuscarRespuesta, EventArgs.Empty)
+            HandleSearchClick(cmdBuscarRespuesta, EventArgs.Empty)
         End If
     End Sub
 
@@ -210,11 +210,11 @@ Partial Public Class frmPrincipal
         txtPregunta.BackColor = System.Drawing.Color.White
     End Sub
 
-    Private Sub HandlePlaceholderClick(sender As Object, e As EventArgs) Handles cmdNegrita.Click
+    Private Sub HandleBoldClick(sender As Object, e As EventArgs) Handles cmdNegrita.Click
 
     End Sub
 
-    Private Sub HandlePlaceholderChanged(sender As Object, e As EventArgs) Handles cmdSubrayado.Click
+    Private Sub HandleUnderlineClick(sender As Object, e As EventArgs) Handles cmdSubrayado.Click
 
     End Sub
 
@@ -222,7 +222,7 @@ Partial Public Class frmPrincipal
 
     End Sub
 
-    Private Sub HandleReservedEvent(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub HandleAdjustClick(sender As Object, e As EventArgs) Handles Button1.Click
 
     End Sub
 

@@ -98,7 +98,7 @@ Partial Public Class frmPrincipal
         End If
     End Sub
 
-    Private Sub OnSearchTextChanged(sender As Object, e As EventArgs) Handles cmdBuscarRespuesta.Click
+    Private Sub HandleSearchClick(sender As Object, e As EventArgs) Handles cmdBuscarRespuesta.Click
 
         If txtBuscaRespuesta.Text.Length > 1 Then
             SearchPreguntas()
@@ -106,7 +106,7 @@ Partial Public Class frmPrincipal
     End Sub
 
     Private Sub SendEmailClick(sender As Object, e As EventArgs) Handles cmdEnviar.Click
-        If ContainsPositiveAmount(txtEmail.Text) Then
+        If EsCorreoValido(txtEmail.Text) Then
             Dim direcComentario As String
             Dim eCorreo As New EnvioEmail.EnviarCorreo(_database, _utilities, _isInitialized)
             direcComentario = Split(Me.lblNomCliente.Text, separadorCadenas)(ubicacionEmailsCliente)
@@ -197,7 +197,7 @@ Partial Public Class frmPrincipal
         sender.BackColor = Color.White
     End Sub
 
-    Private Sub SetAssistanceFlag(sender As Object, e As EventArgs) Handles txtEmail.TextChanged
+    Private Sub HandleEmailTextChanged(sender As Object, e As EventArgs) Handles txtEmail.TextChanged
         Me._allowEditing = True
         lblMensajeEnviado.Visible = False
     End Sub

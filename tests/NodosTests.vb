@@ -85,7 +85,7 @@ Public Class NodosTests
         Return f
     End Function
 
-    ''' <summary>Saving the tree (Yes) ends at dr("") of incluirNodosArbol, an empty literal of the given code.
+    ''' <summary>Saving the tree (Yes) ends at dr("") of nuevoIdArbol, an empty literal of the given code.
     ''' A link node's kind follows its own keys (hidden, so empty here), not the employee's.</summary>
     <Test>
     Public Sub PermisosLlenaElArbolDelEmpleadoYSinConfirmarNoGraba()
