@@ -17,7 +17,7 @@ Partial Public Class frmAyuda
 
                 Dim numero As Long = 0
                 ' The stored Origen is the currently selected category.
-                _currentAnswerId = _selectedCategoryId
+                _audioOrigin = _selectedCategoryId
 
                 ' A Tag of 0 marks a record not yet saved, so it is inserted under a new ID. Any
                 ' other Tag updates the existing row whose Numero equals it.
@@ -25,11 +25,11 @@ Partial Public Class frmAyuda
                     numero = ObtenerMaximoRespuestaAltavoz()
                     ' Single quotes are doubled so text containing apostrophes stays inside its
                     ' SQL literal. The date is written in the current culture's "G" format.
-                    comando = "insert into " & tab & "(ID,Origen, Fecha, Valor, RefSup, Boton, TiposPrograma, Mensaje, TextoAudio) Values(" & numero & "," & _currentAnswerId & ",'" & DateTime.Now.ToString("G") & "'," & valor & ",'" & cadenaID & "','" & cmbBoton.Text.Replace("'", "''") & "','" & cmbTipoPrograma.Text.Replace("'", "''") & "','" & txtMensaje.Text.Replace("'", "''") & "','" & txtTextoAudio.Text.Replace("'", "''") & "')"
+                    comando = "insert into " & tab & "(ID,Origen, Fecha, Valor, RefSup, Boton, TiposPrograma, Mensaje, TextoAudio) Values(" & numero & "," & _audioOrigin & ",'" & DateTime.Now.ToString("G") & "'," & valor & ",'" & cadenaID & "','" & cmbBoton.Text.Replace("'", "''") & "','" & cmbTipoPrograma.Text.Replace("'", "''") & "','" & txtMensaje.Text.Replace("'", "''") & "','" & txtTextoAudio.Text.Replace("'", "''") & "')"
 
                 Else
                     numero = txtIdAudio.Tag
-                    comando = "update " & tab & " set TextoAudio='" & txtTextoAudio.Text.Replace("'", "''") & "', Valor=" & valor & ", Origen='" & _currentAnswerId & "', RefSup='" & cadenaID & "', Boton='" & cmbBoton.Text.Replace("'", "''") & "', Mensaje='" & txtMensaje.Text.Replace("'", "''") & "', TiposPrograma='" & cmbTipoPrograma.Text.Replace("'", "''") & "' where Numero=" & numero
+                    comando = "update " & tab & " set TextoAudio='" & txtTextoAudio.Text.Replace("'", "''") & "', Valor=" & valor & ", Origen='" & _audioOrigin & "', RefSup='" & cadenaID & "', Boton='" & cmbBoton.Text.Replace("'", "''") & "', Mensaje='" & txtMensaje.Text.Replace("'", "''") & "', TiposPrograma='" & cmbTipoPrograma.Text.Replace("'", "''") & "' where Numero=" & numero
                 End If
 
 

@@ -43,7 +43,7 @@ Partial Public Class frmAyuda
         Dim numeroOrden As Long = GetNextChildId()
 
         ' Tipo 0 stores this row as an answer; SubmitQuestion writes Tipo 1.
-        Dim consulta As String = "INSERT INTO [" & _audioPath & "] (Orden,Tipo,padre)  SELECT " & numeroOrden & ",0," & lblIdPadre.Tag
+        Dim consulta As String = "INSERT INTO [" & _treeTableName & "] (Orden,Tipo,padre)  SELECT " & numeroOrden & ",0," & lblIdPadre.Tag
 
         Dim i As Integer = _database.GrabacionBD(consulta)
         ' The cloud result is not checked, so the local row stays even when the cloud write fails.
@@ -112,7 +112,7 @@ Partial Public Class frmAyuda
         Dim i As Integer
 
         ' Single quotes are doubled so the question text stays inside the SQL string literal.
-        consulta = "INSERT INTO [" & _audioPath & "] (Texto,Tipo,Padre) SELECT '" & Replace(txtPreguntaCliente.Text, "'", "''") & "',1," & lblIdPadre.Tag
+        consulta = "INSERT INTO [" & _treeTableName & "] (Texto,Tipo,Padre) SELECT '" & Replace(txtPreguntaCliente.Text, "'", "''") & "',1," & lblIdPadre.Tag
 
         i = _database.GrabacionBD(consulta)
         ejecutarAzure(consulta)
@@ -279,8 +279,8 @@ Partial Public Class frmAyuda
     Private Sub MarkCopyBranch(sender As Object, e As EventArgs) Handles cmdCopiarRama.Click
         ' Only nodes above 200 can be marked, and the yellow colour shows that a branch is marked.
         If lblIdPadre.Tag > 200 Then
-            _esNuevo = True
-            _anchoMinimo = CInt(lblIdPadre.Tag)
+            _copyBranchMarked = True
+            _copyBranchId = CInt(lblIdPadre.Tag)
             cmdCopiarRama.BackColor = Color.Yellow
         Else
             MsgBox("No se puede clonar esta rama", MsgBoxStyle.Exclamation)

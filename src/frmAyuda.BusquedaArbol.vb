@@ -29,7 +29,7 @@ Partial Public Class frmAyuda
         continuar = _database.GrabacionBD("PRAGMA foreign_keys=on")
 
         Consulta = "SELECT NumeroDeNodo, NodoPadre, TextoMostrar, idTematica, idAyuda, idContrato, idCategoria " +
-                "FROM Ayuda WHERE idCliente=" + _audioPath + " AND TextoMostrar LIKE '%" + Replace(texto, "'", "''") + "%'"
+                "FROM Ayuda WHERE idCliente=" + _treeTableName + " AND TextoMostrar LIKE '%" + Replace(texto, "'", "''") + "%'"
 
         trAyuda = _database.ConsultaBD_DataTableReader(Consulta)
 
@@ -108,7 +108,7 @@ Partial Public Class frmAyuda
         Dim continuar As Integer
 
         Consulta = "SELECT NumeroDeNodo, NodoPadre, TextoMostrar, idTematica, idAyuda, idContrato, idCategoria " +
-                "FROM Ayuda WHERE idCliente=" + _audioPath + " AND NumeroDeNodo=" + CStr(idPadre)
+                "FROM Ayuda WHERE idCliente=" + _treeTableName + " AND NumeroDeNodo=" + CStr(idPadre)
 
         DRTabla = _database.ConsultaBD_DataTableReader(Consulta)
         If (DRTabla.Read = True) Then

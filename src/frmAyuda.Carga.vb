@@ -54,37 +54,37 @@ Partial Public Class frmAyuda
         ' values an earlier call left.
         Select Case _selectedCategoryId
             Case 1
-                _audioPath = gc360
+                _treeTableName = gc360
                 _answerTableName = gcAyudaGeneral
                 lblNomArbol.Text = tit_ArbolGeneral
                 _condicionArbol = "G"
             Case 2
-                _audioPath = gc360
+                _treeTableName = gc360
                 _answerTableName = gcAyudaECP
                 lblNomArbol.Text = tit_ArbolECP
                 _condicionArbol = "E"
             Case 3
-                _audioPath = gc360
+                _treeTableName = gc360
                 _answerTableName = gcAyudaMoney2
                 lblNomArbol.Text = tit_ArbolMoney2
                 _condicionArbol = "M"
             Case 4
-                _audioPath = gc360
+                _treeTableName = gc360
                 _answerTableName = gcAyudaAlarmas
                 lblNomArbol.Text = tit_ArbolAlarmas
                 _condicionArbol = "A"
             Case 5
-                _audioPath = gcComprobar
+                _treeTableName = gcComprobar
                 _answerTableName = gcComprobarAyuda
                 lblNomArbol.Text = TitComprobarAyuda
                 _condicionArbol = "C"
             Case 6
-                _audioPath = gcAyudaCopiaSeg
+                _treeTableName = gcAyudaCopiaSeg
                 _answerTableName = gcAyudaCopiaSeg
                 lblNomArbol.Text = tit_ArbolNtGeneral
                 _condicionArbol = "CS"
             Case 7
-                _audioPath = EmbeddedResources.EmbeddedStringReader.ReadString(8187)
+                _treeTableName = EmbeddedResources.EmbeddedStringReader.ReadString(8187)
                 _answerTableName = EmbeddedResources.EmbeddedStringReader.ReadString(8228)
                 lblNomArbol.Text = EmbeddedResources.EmbeddedStringReader.ReadString(8267)
                 _condicionArbol = EmbeddedResources.EmbeddedStringReader.ReadString(8292)
@@ -135,7 +135,7 @@ Partial Public Class frmAyuda
             lblNomCliente.Tag = 0
         End If
         ' This is set whether or not a client row was found.
-        _hasCliente = gcTrue
+        _greetByEmail = gcTrue
     End Sub
     Public Sub colorcarPaneles()
         ' The panel is stretched across the whole client area from the left edge.
@@ -181,7 +181,7 @@ Partial Public Class frmAyuda
         ' A Tag of 0 or less means no parent node has been chosen. New nodes always need a parent.
         If lblIdPadre.Tag > 0 Then
             ' The dialog title is the tree name, two spaces, then the client's question.
-            Dim nodos As New FrmCrearNodos(_database, _utilities, _employeePermissions, CInt(lblIdPadre.Tag), _audioPath, _codigoCliente, lblNomArbol.Text & "  " & txtPreguntaCliente.Text, _attachmentPath, _maxRetries)
+            Dim nodos As New FrmCrearNodos(_database, _utilities, _employeePermissions, CInt(lblIdPadre.Tag), _treeTableName, _codigoCliente, lblNomArbol.Text & "  " & txtPreguntaCliente.Text, _previousBranchName, _previousAnswerId)
             If nodos.ShowDialog() = DialogResult.OK Then
                 ' The data is reloaded only after the dialog returns OK. The links tree is then
                 ' rebuilt from root id 0.

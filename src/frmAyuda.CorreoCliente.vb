@@ -11,9 +11,9 @@ Partial Public Class frmAyuda
             ' Takes the second space-separated word of the client label as the greeting name, or
             ' its only word when the label holds one.
             CuerpoMensaje = If(NombreCliente.Length > 1, NombreCliente(1), NombreCliente(0))
-            ' _hasCliente is set by any edit of the email box, so the greeting then uses the
+            ' _greetByEmail is set by any edit of the email box, so the greeting then uses the
             ' address instead.
-            If _hasCliente = True Then
+            If _greetByEmail = True Then
                 CuerpoMensaje = txtEmail.Text
             End If
             Dim Pregunta As String
@@ -114,8 +114,8 @@ Partial Public Class frmAyuda
 
     Private Sub DeleteSelectedRecords(sender As Object, e As EventArgs)
 
-        Dim I1 As Integer = _database.Delete_BD_Local("Historial_Clientes", "id=" & _elapsedTicks)
-        Dim I2 As Integer = _database.Delete_BD_Local("consultas", "id=" & _audioId)
+        Dim I1 As Integer = _database.Delete_BD_Local("Historial_Clientes", "id=" & _historialId)
+        Dim I2 As Integer = _database.Delete_BD_Local("consultas", "id=" & _consultaId)
 
         ClearFields()
         frBotones.Visible = CBool(0)
@@ -126,7 +126,7 @@ Partial Public Class frmAyuda
     End Sub
 
     Private Sub OnEmailTextChanged(sender As Object, e As EventArgs) Handles txtEmail.TextChanged
-        _hasCliente = CBool(1)
+        _greetByEmail = CBool(1)
         lblMensajeEnviado.Visible = CBool(0)
 
     End Sub

@@ -1008,14 +1008,14 @@ Partial Class frmAyuda
 
     Private _bindingEnlaces As BindingSource
     Private _dateFormat As String
-    Private _elapsedTicks As Long
-    Private _audioId As Long
-    Private _dragStartPoint As Point
+    Private _historialId As Long
+    Private _consultaId As Long
+    Private _animationTarget As Point
     Private _currentScale As Double
     Private _targetScale As Double
     Private _moveStep As Integer
     Private _isMoving As Boolean
-    Private _hasCliente As Boolean
+    Private _greetByEmail As Boolean
     Private _selectedQuestion As String
     Private _respuestaActual As String
     Private _isNewRecord As Boolean
@@ -1033,18 +1033,18 @@ Partial Class frmAyuda
     Public lstCategoria As List(Of frmAyuda.Categoria)
     Private _selectionHandled As Boolean
     Private _selectedCategoryId As Integer
-    Private _audioPath As String
+    Private _treeTableName As String
     Private _condicionArbol As String
     Private _answerTableName As String
-    Private _currentAnswer As String
-    Private _currentAnswerId As Integer
-    Private _audioFileName As String
+    Private _permissionKeys As String
+    Private _audioOrigin As Integer
+    Private _programDescription As String
     Private _audioStatus As String
     Private _attachmentCount As Integer
-    Private _esNuevo As Boolean
-    Private _anchoMinimo As Integer
+    Private _copyBranchMarked As Boolean
+    Private _copyBranchId As Integer
     Private _adjuntos As List(Of String)
-    Private _attachmentPath As String
-    Private _maxRetries As Integer
+    Private _previousBranchName As String
+    Private _previousAnswerId As Integer
     Private _nodosCargados As List(Of TreeNode)
 End Class

@@ -7,7 +7,7 @@ Partial Public Class frmAyuda
 
     Private Sub SaveNodeProgram(sender As Object, e As EventArgs) Handles Button23.Click
         If lblIdPadre.Tag > 0 Then
-            Dim comando As String = "UPDATE arbol SET " & Replace(_audioPath, "'", "''") & Posicion & cbPrograma.SelectedIndex & ProgramaArbol & cbTipoPrograma.SelectedIndex & "WHERE Idarbol=" & lblIdPadre.Tag
+            Dim comando As String = "UPDATE arbol SET " & Replace(_treeTableName, "'", "''") & Posicion & cbPrograma.SelectedIndex & ProgramaArbol & cbTipoPrograma.SelectedIndex & "WHERE Idarbol=" & lblIdPadre.Tag
             _database.GrabacionBD(comando)
 
             'Registro cambio tipo proceso
@@ -70,7 +70,7 @@ Partial Public Class frmAyuda
         'SALVAR LISTADIO
 
 
-        dr = _database.ConsultaBD_DataTableReader(consulAyuUpdate_Pt1 & Replace(_audioPath, "'", "''") & consulAyuUpdate_Pt2)
+        dr = _database.ConsultaBD_DataTableReader(consulAyuUpdate_Pt1 & Replace(_treeTableName, "'", "''") & consulAyuUpdate_Pt2)
 
         Dim cPDF As Listados.CrearListadoExternos
 
@@ -100,7 +100,7 @@ Partial Public Class frmAyuda
 
         cPDF = New Listados.CrearListadoExternos()
         'Llamo
-        Call cPDF.CrearListadoPreguntasRespuestas(_database, _utilities, fechaHastaN, fechaDesdeN, _audioPath)
+        Call cPDF.CrearListadoPreguntasRespuestas(_database, _utilities, fechaHastaN, fechaDesdeN, _treeTableName)
 
         MsgBox(salvListad, vbInformation, titulo)
 

@@ -11,7 +11,7 @@ Partial Public Class frmAyuda
         Dim lPermiso As String = EmbeddedStringReader.ReadString(16929)
         Dim lPermisoFunciones As String = EmbeddedStringReader.ReadString(16956)
 
-        If _currentAnswer.Contains(EmbeddedStringReader.ReadString(16844)) Then
+        If _permissionKeys.Contains(EmbeddedStringReader.ReadString(16844)) Then
             lPermiso = EmbeddedStringReader.ReadString(16896)
             lPermisoFunciones = EmbeddedStringReader.ReadString(16981)
         End If
@@ -31,19 +31,19 @@ Partial Public Class frmAyuda
         ' Operators.CompareString returns a negative, zero or positive Integer. Its third argument
         ' selects text (case-insensitive) comparison when True. Both that flag and the value the
         ' result is checked against come from stored integers, not literals.
-        If _currentAnswer.Contains(EmbeddedStringReader.ReadString(17565)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17586)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17603)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17620)) Or Operators.CompareString(_currentAnswer, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6684) <> 0) = EmbeddedDataReader.ReadInt32(6688) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17650)) Then
+        If _permissionKeys.Contains(EmbeddedStringReader.ReadString(17565)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17586)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17603)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17620)) Or Operators.CompareString(_permissionKeys, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6684) <> 0) = EmbeddedDataReader.ReadInt32(6688) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17650)) Then
             nodo.Nodes.Add(CreateLinkNode(EmbeddedStringReader.ReadString(17667), EmbeddedStringReader.ReadString(17690), EmbeddedStringReader.ReadString(17721)))
         End If
 
-        If _currentAnswer.Contains(EmbeddedStringReader.ReadString(17586)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17603)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17620)) Or Operators.CompareString(_currentAnswer, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6692) <> 0) = EmbeddedDataReader.ReadInt32(6696) Then
+        If _permissionKeys.Contains(EmbeddedStringReader.ReadString(17586)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17603)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17620)) Or Operators.CompareString(_permissionKeys, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6692) <> 0) = EmbeddedDataReader.ReadInt32(6696) Then
             nodo.Nodes.Add(CreateLinkNode(EmbeddedStringReader.ReadString(17740), EmbeddedStringReader.ReadString(17771), EmbeddedStringReader.ReadString(17812)))
         End If
 
-        If _currentAnswer.Contains(EmbeddedStringReader.ReadString(17620)) Or Operators.CompareString(_currentAnswer, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6700) <> 0) = EmbeddedDataReader.ReadInt32(6704) Then
+        If _permissionKeys.Contains(EmbeddedStringReader.ReadString(17620)) Or Operators.CompareString(_permissionKeys, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6700) <> 0) = EmbeddedDataReader.ReadInt32(6704) Then
             nodo.Nodes.Add(CreateLinkNode(EmbeddedStringReader.ReadString(17839), EmbeddedStringReader.ReadString(17858), EmbeddedStringReader.ReadString(17887)))
         End If
 
-        If _currentAnswer.Contains(EmbeddedStringReader.ReadString(17902)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17923)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17942)) Then
+        If _permissionKeys.Contains(EmbeddedStringReader.ReadString(17902)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17923)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17942)) Then
             nodo.Nodes.Add(CreateLinkNode(EmbeddedStringReader.ReadString(17957), EmbeddedStringReader.ReadString(17974), EmbeddedStringReader.ReadString(17999)))
             nodo.Nodes.Add(CreateLinkNode(EmbeddedStringReader.ReadString(18012), EmbeddedStringReader.ReadString(18033), EmbeddedStringReader.ReadString(1771)))
             nodo.Nodes.Add(CreateLinkNode(EmbeddedStringReader.ReadString(18062), EmbeddedStringReader.ReadString(18079), EmbeddedStringReader.ReadString(18104)))
@@ -51,7 +51,7 @@ Partial Public Class frmAyuda
             nodo.Nodes.Add(CreateLinkNode(EmbeddedStringReader.ReadString(18184), EmbeddedStringReader.ReadString(18203), EmbeddedStringReader.ReadString(18230)))
         End If
 
-        If _currentAnswer.Contains(EmbeddedStringReader.ReadString(18245)) Then
+        If _permissionKeys.Contains(EmbeddedStringReader.ReadString(18245)) Then
             nodo.Nodes.Add(CreateLinkNode(EmbeddedStringReader.ReadString(17957), EmbeddedStringReader.ReadString(17974), EmbeddedStringReader.ReadString(17999)))
             nodo.Nodes.Add(CreateLinkNode(EmbeddedStringReader.ReadString(18062), EmbeddedStringReader.ReadString(18079), EmbeddedStringReader.ReadString(18104)))
             nodo.Nodes.Add(CreateLinkNode(EmbeddedStringReader.ReadString(18184), EmbeddedStringReader.ReadString(18203), EmbeddedStringReader.ReadString(18230)))
@@ -69,7 +69,7 @@ Partial Public Class frmAyuda
         ' In an ElseIf chain only the first matching branch runs. A value that passes tests in
         ' more than one branch gets only the children of the earliest one, so reordering the
         ' branches changes which list such a role sees.
-        If _currentAnswer.Contains(EmbeddedStringReader.ReadString(17565)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17586)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17620)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17603)) Then
+        If _permissionKeys.Contains(EmbeddedStringReader.ReadString(17565)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17586)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17620)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17603)) Then
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(18277), EmbeddedStringReader.ReadString(18286), EmbeddedStringReader.ReadString(18303)), EmbeddedStringReader.ReadString(18330)))
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(18277), EmbeddedStringReader.ReadString(18286), EmbeddedStringReader.ReadString(18375)), EmbeddedStringReader.ReadString(18398)))
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(18277), EmbeddedStringReader.ReadString(18286), EmbeddedStringReader.ReadString(18455)), EmbeddedStringReader.ReadString(18476)))
@@ -85,7 +85,7 @@ Partial Public Class frmAyuda
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(18277), EmbeddedStringReader.ReadString(18286), EmbeddedStringReader.ReadString(19150)), EmbeddedStringReader.ReadString(19197)))
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(18277), EmbeddedStringReader.ReadString(18286), EmbeddedStringReader.ReadString(19242)), EmbeddedStringReader.ReadString(19283)))
             trvPermisos.Nodes.Add(nodo)
-        ElseIf _currentAnswer.Contains(EmbeddedStringReader.ReadString(19322)) Or Operators.CompareString(_currentAnswer, EmbeddedStringReader.ReadString(16844), EmbeddedDataReader.ReadInt32(6708) <> 0) = EmbeddedDataReader.ReadInt32(6712) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(19347)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(19368)) Then
+        ElseIf _permissionKeys.Contains(EmbeddedStringReader.ReadString(19322)) Or Operators.CompareString(_permissionKeys, EmbeddedStringReader.ReadString(16844), EmbeddedDataReader.ReadInt32(6708) <> 0) = EmbeddedDataReader.ReadInt32(6712) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(19347)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(19368)) Then
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(19387), EmbeddedStringReader.ReadString(18286), EmbeddedStringReader.ReadString(18303)), EmbeddedStringReader.ReadString(18330)))
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(19387), EmbeddedStringReader.ReadString(18286), EmbeddedStringReader.ReadString(18375)), EmbeddedStringReader.ReadString(18398)))
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(19387), EmbeddedStringReader.ReadString(18286), EmbeddedStringReader.ReadString(18455)), EmbeddedStringReader.ReadString(18476)))
@@ -102,7 +102,7 @@ Partial Public Class frmAyuda
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(19387), EmbeddedStringReader.ReadString(18286), EmbeddedStringReader.ReadString(19150)), EmbeddedStringReader.ReadString(19197)))
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(19387), EmbeddedStringReader.ReadString(18286), EmbeddedStringReader.ReadString(19242)), EmbeddedStringReader.ReadString(19283)))
             trvPermisos.Nodes.Add(nodo)
-        ElseIf _currentAnswer.Contains(EmbeddedStringReader.ReadString(17902)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17923)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(18245)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17942)) Then
+        ElseIf _permissionKeys.Contains(EmbeddedStringReader.ReadString(17902)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17923)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(18245)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17942)) Then
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(19538), EmbeddedStringReader.ReadString(18286), EmbeddedStringReader.ReadString(18303)), EmbeddedStringReader.ReadString(18330)))
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(19538), EmbeddedStringReader.ReadString(18286), EmbeddedStringReader.ReadString(18375)), EmbeddedStringReader.ReadString(18398)))
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(19538), EmbeddedStringReader.ReadString(18286), EmbeddedStringReader.ReadString(18455)), EmbeddedStringReader.ReadString(18476)))
@@ -121,16 +121,16 @@ Partial Public Class frmAyuda
 
         nodo = CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(17012), lPermiso, EmbeddedStringReader.ReadString(19561)), EmbeddedStringReader.ReadString(19578))
         nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(19137), lPermiso, EmbeddedStringReader.ReadString(19609)), EmbeddedStringReader.ReadString(19630)))
-        If _currentAnswer.Contains(EmbeddedStringReader.ReadString(17565)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17586)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17603)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17620)) Or Operators.CompareString(_currentAnswer, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6716) <> 0) = EmbeddedDataReader.ReadInt32(6720) Then
+        If _permissionKeys.Contains(EmbeddedStringReader.ReadString(17565)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17586)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17603)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17620)) Or Operators.CompareString(_permissionKeys, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6716) <> 0) = EmbeddedDataReader.ReadInt32(6720) Then
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(19137), lPermiso, EmbeddedStringReader.ReadString(19659)), EmbeddedStringReader.ReadString(19676)))
         End If
         nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(19137), lPermiso, EmbeddedStringReader.ReadString(19707)), EmbeddedStringReader.ReadString(19740)))
-        If _currentAnswer.Contains(EmbeddedStringReader.ReadString(17565)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17586)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17620)) Or Operators.CompareString(_currentAnswer, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6724) <> 0) = EmbeddedDataReader.ReadInt32(6728) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17603)) Then
+        If _permissionKeys.Contains(EmbeddedStringReader.ReadString(17565)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17586)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17620)) Or Operators.CompareString(_permissionKeys, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6724) <> 0) = EmbeddedDataReader.ReadInt32(6728) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17603)) Then
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(19137), lPermiso, EmbeddedStringReader.ReadString(19787)), EmbeddedStringReader.ReadString(19800)))
         End If
         trvPermisos.Nodes.Add(nodo)
 
-        If _currentAnswer.Contains(EmbeddedStringReader.ReadString(17565)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17586)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17603)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17620)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17650)) Or Operators.CompareString(_currentAnswer, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6732) <> 0) = EmbeddedDataReader.ReadInt32(6736) Or Operators.CompareString(_currentAnswer, EmbeddedStringReader.ReadString(19869), EmbeddedDataReader.ReadInt32(6740) <> 0) = EmbeddedDataReader.ReadInt32(6744) Then
+        If _permissionKeys.Contains(EmbeddedStringReader.ReadString(17565)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17586)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17603)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17620)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17650)) Or Operators.CompareString(_permissionKeys, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6732) <> 0) = EmbeddedDataReader.ReadInt32(6736) Or Operators.CompareString(_permissionKeys, EmbeddedStringReader.ReadString(19869), EmbeddedDataReader.ReadInt32(6740) <> 0) = EmbeddedDataReader.ReadInt32(6744) Then
             nodo = CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(17012), lPermiso, EmbeddedStringReader.ReadString(19896)), EmbeddedStringReader.ReadString(303))
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(19911), EmbeddedStringReader.ReadString(19922), EmbeddedStringReader.ReadString(19947)), EmbeddedStringReader.ReadString(19980)))
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(19911), EmbeddedStringReader.ReadString(19922), EmbeddedStringReader.ReadString(18704)), EmbeddedStringReader.ReadString(20009)))
@@ -139,7 +139,7 @@ Partial Public Class frmAyuda
             trvPermisos.Nodes.Add(nodo)
         End If
 
-        If _currentAnswer.Contains(EmbeddedStringReader.ReadString(17565)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17586)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17603)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17620)) Or Operators.CompareString(_currentAnswer, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6748) <> 0) = EmbeddedDataReader.ReadInt32(6752) Or Operators.CompareString(_currentAnswer, EmbeddedStringReader.ReadString(19869), EmbeddedDataReader.ReadInt32(6756) <> 0) = EmbeddedDataReader.ReadInt32(6760) Then
+        If _permissionKeys.Contains(EmbeddedStringReader.ReadString(17565)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17586)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17603)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17620)) Or Operators.CompareString(_permissionKeys, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6748) <> 0) = EmbeddedDataReader.ReadInt32(6752) Or Operators.CompareString(_permissionKeys, EmbeddedStringReader.ReadString(19869), EmbeddedDataReader.ReadInt32(6756) <> 0) = EmbeddedDataReader.ReadInt32(6760) Then
             nodo = CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(17012), lPermiso, EmbeddedStringReader.ReadString(20190)), EmbeddedStringReader.ReadString(20215))
             trvPermisos.Nodes.Add(nodo)
         End If
@@ -151,7 +151,7 @@ Partial Public Class frmAyuda
         nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(20280), lPermisoFunciones, EmbeddedStringReader.ReadString(20487)), EmbeddedStringReader.ReadString(20514)))
         nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(20280), lPermisoFunciones, EmbeddedStringReader.ReadString(20535)), EmbeddedStringReader.ReadString(20564)))
         nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(20280), lPermisoFunciones, EmbeddedStringReader.ReadString(18704)), EmbeddedStringReader.ReadString(20605)))
-        If _currentAnswer.Contains(EmbeddedStringReader.ReadString(17565)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17586)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17603)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17620)) Or Operators.CompareString(_currentAnswer, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6764) <> 0) = EmbeddedDataReader.ReadInt32(6768) Then
+        If _permissionKeys.Contains(EmbeddedStringReader.ReadString(17565)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17586)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17603)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17620)) Or Operators.CompareString(_permissionKeys, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6764) <> 0) = EmbeddedDataReader.ReadInt32(6768) Then
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(20280), lPermisoFunciones, EmbeddedStringReader.ReadString(20650)), EmbeddedStringReader.ReadString(20673)))
         End If
         trvPermisos.Nodes.Add(nodo)
@@ -167,12 +167,12 @@ Partial Public Class frmAyuda
         nodo = CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(17012), lPermiso, EmbeddedStringReader.ReadString(21232)), EmbeddedStringReader.ReadString(21255))
         trvPermisos.Nodes.Add(nodo)
 
-        If Operators.CompareString(_currentAnswer, EmbeddedStringReader.ReadString(16844), EmbeddedDataReader.ReadInt32(6772) <> 0) = EmbeddedDataReader.ReadInt32(6776) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17902)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17942)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17923)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(19322)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(18245)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(19347)) Then
+        If Operators.CompareString(_permissionKeys, EmbeddedStringReader.ReadString(16844), EmbeddedDataReader.ReadInt32(6772) <> 0) = EmbeddedDataReader.ReadInt32(6776) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17902)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17942)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17923)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(19322)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(18245)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(19347)) Then
             nodo = CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(17012), lPermiso, EmbeddedStringReader.ReadString(995)), EmbeddedStringReader.ReadString(21318))
             trvPermisos.Nodes.Add(nodo)
             nodo = CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(17012), lPermiso, EmbeddedStringReader.ReadString(21359)), EmbeddedStringReader.ReadString(21378))
             trvPermisos.Nodes.Add(nodo)
-        ElseIf Operators.CompareString(_currentAnswer, EmbeddedStringReader.ReadString(19869), EmbeddedDataReader.ReadInt32(6780) <> 0) = EmbeddedDataReader.ReadInt32(6784) Then
+        ElseIf Operators.CompareString(_permissionKeys, EmbeddedStringReader.ReadString(19869), EmbeddedDataReader.ReadInt32(6780) <> 0) = EmbeddedDataReader.ReadInt32(6784) Then
             nodo = CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(17012), lPermiso, EmbeddedStringReader.ReadString(21359)), EmbeddedStringReader.ReadString(21378))
             trvPermisos.Nodes.Add(nodo)
         Else
@@ -180,7 +180,7 @@ Partial Public Class frmAyuda
             trvPermisos.Nodes.Add(nodo)
         End If
 
-        If _currentAnswer.Contains(EmbeddedStringReader.ReadString(17603)) Then
+        If _permissionKeys.Contains(EmbeddedStringReader.ReadString(17603)) Then
             nodo = CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(17012), lPermiso, EmbeddedStringReader.ReadString(21496)), EmbeddedStringReader.ReadString(21519))
             trvPermisos.Nodes.Add(nodo)
         End If
@@ -193,14 +193,14 @@ Partial Public Class frmAyuda
         nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(22077)), EmbeddedStringReader.ReadString(22106)))
         nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(22155)), EmbeddedStringReader.ReadString(22186)))
         nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(22249)), EmbeddedStringReader.ReadString(22284)))
-        If _currentAnswer.Contains(EmbeddedStringReader.ReadString(17565)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17586)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17603)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17620)) Or Operators.CompareString(_currentAnswer, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6788) <> 0) = EmbeddedDataReader.ReadInt32(6792) Then
+        If _permissionKeys.Contains(EmbeddedStringReader.ReadString(17565)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17586)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17603)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17620)) Or Operators.CompareString(_permissionKeys, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6788) <> 0) = EmbeddedDataReader.ReadInt32(6792) Then
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(22335)), EmbeddedStringReader.ReadString(22374)))
         End If
         nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(22415)), EmbeddedStringReader.ReadString(22454)))
-        If Not (_currentAnswer.Contains(EmbeddedStringReader.ReadString(17565)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17586)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17603)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17620)) Or Operators.CompareString(_currentAnswer, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6796) <> 0) = EmbeddedDataReader.ReadInt32(6800)) Then
+        If Not (_permissionKeys.Contains(EmbeddedStringReader.ReadString(17565)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17586)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17603)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17620)) Or Operators.CompareString(_permissionKeys, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6796) <> 0) = EmbeddedDataReader.ReadInt32(6800)) Then
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(22495)), EmbeddedStringReader.ReadString(22520)))
         End If
-        If _currentAnswer.Contains(EmbeddedStringReader.ReadString(17603)) Then
+        If _permissionKeys.Contains(EmbeddedStringReader.ReadString(17603)) Then
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(22559)), EmbeddedStringReader.ReadString(22606)))
         End If
         nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(22655)), EmbeddedStringReader.ReadString(22696)))
@@ -215,7 +215,7 @@ Partial Public Class frmAyuda
         nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(23363)), EmbeddedStringReader.ReadString(17157)))
         nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(23392)), EmbeddedStringReader.ReadString(17301)))
         nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(23417)), EmbeddedStringReader.ReadString(17228)))
-        If _currentAnswer.Contains(EmbeddedStringReader.ReadString(17565)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17586)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17603)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17620)) Or Operators.CompareString(_currentAnswer, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6804) <> 0) = EmbeddedDataReader.ReadInt32(6808) Then
+        If _permissionKeys.Contains(EmbeddedStringReader.ReadString(17565)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17586)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17603)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17620)) Or Operators.CompareString(_permissionKeys, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6804) <> 0) = EmbeddedDataReader.ReadInt32(6808) Then
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(23442)), EmbeddedStringReader.ReadString(17721)))
         End If
         nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(23467)), EmbeddedStringReader.ReadString(23494)))
@@ -225,7 +225,7 @@ Partial Public Class frmAyuda
         nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(23621)), EmbeddedStringReader.ReadString(23648)))
         nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(23669)), EmbeddedStringReader.ReadString(23696)))
         nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(23739)), EmbeddedStringReader.ReadString(18583)))
-        If _currentAnswer.Contains(EmbeddedStringReader.ReadString(17603)) Then
+        If _permissionKeys.Contains(EmbeddedStringReader.ReadString(17603)) Then
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(23768)), EmbeddedStringReader.ReadString(23801)))
         End If
         nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(23828)), EmbeddedStringReader.ReadString(23873)))
@@ -244,25 +244,25 @@ Partial Public Class frmAyuda
         nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(24796)), EmbeddedStringReader.ReadString(24825)))
         nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(24848)), EmbeddedStringReader.ReadString(24879)))
         nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(24912)), EmbeddedStringReader.ReadString(24957)))
-        If _currentAnswer.Contains(EmbeddedStringReader.ReadString(17565)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17586)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17603)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17620)) Or Operators.CompareString(_currentAnswer, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6812) <> 0) = EmbeddedDataReader.ReadInt32(6816) Then
+        If _permissionKeys.Contains(EmbeddedStringReader.ReadString(17565)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17586)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17603)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17620)) Or Operators.CompareString(_permissionKeys, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6812) <> 0) = EmbeddedDataReader.ReadInt32(6816) Then
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(25000)), EmbeddedStringReader.ReadString(25025)))
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(25080)), EmbeddedStringReader.ReadString(25107)))
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(25190)), EmbeddedStringReader.ReadString(25221)))
         End If
-        If _currentAnswer.Contains(EmbeddedStringReader.ReadString(17565)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17586)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17603)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17620)) Or Operators.CompareString(_currentAnswer, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6820) <> 0) = EmbeddedDataReader.ReadInt32(6824) Then
+        If _permissionKeys.Contains(EmbeddedStringReader.ReadString(17565)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17586)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17603)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17620)) Or Operators.CompareString(_permissionKeys, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6820) <> 0) = EmbeddedDataReader.ReadInt32(6824) Then
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(25294)), EmbeddedStringReader.ReadString(25327)))
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(25356)), EmbeddedStringReader.ReadString(25389)))
         End If
         nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(25418)), EmbeddedStringReader.ReadString(25441)))
         nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(25468)), EmbeddedStringReader.ReadString(25505)))
-        If _currentAnswer.Contains(EmbeddedStringReader.ReadString(17565)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17586)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17603)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17620)) Or Operators.CompareString(_currentAnswer, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6828) <> 0) = EmbeddedDataReader.ReadInt32(6832) Then
+        If _permissionKeys.Contains(EmbeddedStringReader.ReadString(17565)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17586)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17603)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17620)) Or Operators.CompareString(_permissionKeys, EmbeddedStringReader.ReadString(17627), EmbeddedDataReader.ReadInt32(6828) <> 0) = EmbeddedDataReader.ReadInt32(6832) Then
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(25538)), EmbeddedStringReader.ReadString(25569)))
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(25596)), EmbeddedStringReader.ReadString(25631)))
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(25662)), EmbeddedStringReader.ReadString(25701)))
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(25748)), EmbeddedStringReader.ReadString(25783)))
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(25832)), EmbeddedStringReader.ReadString(25879)))
         End If
-        If _currentAnswer.Contains(EmbeddedStringReader.ReadString(17902)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17923)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(17942)) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(18245)) Then
+        If _permissionKeys.Contains(EmbeddedStringReader.ReadString(17902)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17923)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(17942)) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(18245)) Then
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(25924)), EmbeddedStringReader.ReadString(25965)))
         End If
         nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(21660), EmbeddedStringReader.ReadString(16956), EmbeddedStringReader.ReadString(26008)), EmbeddedStringReader.ReadString(26045)))
@@ -281,7 +281,7 @@ Partial Public Class frmAyuda
         ' containing the 18245 text shows this node whatever the first three tests give. If(...,
         ' 1, 0) turns the Boolean from Contains into an Integer so it can be compared with a
         ' stored integer.
-        If If(_currentAnswer.Contains(EmbeddedStringReader.ReadString(16844)), 1, 0) = EmbeddedDataReader.ReadInt32(6836) And (Operators.CompareString(_currentAnswer, EmbeddedStringReader.ReadString(19368), EmbeddedDataReader.ReadInt32(6840) <> 0) And &HFFFFFFFFL) > (EmbeddedDataReader.ReadInt32(6844) And &HFFFFFFFFL) And Operators.CompareString(_currentAnswer, EmbeddedStringReader.ReadString(17942), EmbeddedDataReader.ReadInt32(6848) <> 0) = EmbeddedDataReader.ReadInt32(6852) Or _currentAnswer.Contains(EmbeddedStringReader.ReadString(18245)) Then
+        If If(_permissionKeys.Contains(EmbeddedStringReader.ReadString(16844)), 1, 0) = EmbeddedDataReader.ReadInt32(6836) And (Operators.CompareString(_permissionKeys, EmbeddedStringReader.ReadString(19368), EmbeddedDataReader.ReadInt32(6840) <> 0) And &HFFFFFFFFL) > (EmbeddedDataReader.ReadInt32(6844) And &HFFFFFFFFL) And Operators.CompareString(_permissionKeys, EmbeddedStringReader.ReadString(17942), EmbeddedDataReader.ReadInt32(6848) <> 0) = EmbeddedDataReader.ReadInt32(6852) Or _permissionKeys.Contains(EmbeddedStringReader.ReadString(18245)) Then
             nodo = CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(17012), lPermiso, EmbeddedStringReader.ReadString(20190)), EmbeddedStringReader.ReadString(26616))
             trvPermisos.Nodes.Add(nodo)
         End If
@@ -301,7 +301,7 @@ Partial Public Class frmAyuda
         nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(26700), EmbeddedStringReader.ReadString(16929), EmbeddedStringReader.ReadString(27485)), EmbeddedStringReader.ReadString(27504)))
         trvPermisos.Nodes.Add(nodo)
 
-        If If(_currentAnswer.Contains(EmbeddedStringReader.ReadString(16844)), 1, 0) = EmbeddedDataReader.ReadInt32(6856) And (Operators.CompareString(_currentAnswer, EmbeddedStringReader.ReadString(19368), EmbeddedDataReader.ReadInt32(6860) <> 0) And &HFFFFFFFFL) > (EmbeddedDataReader.ReadInt32(6864) And &HFFFFFFFFL) And (Operators.CompareString(_currentAnswer, EmbeddedStringReader.ReadString(17942), EmbeddedDataReader.ReadInt32(6868) <> 0) And &HFFFFFFFFL) > (EmbeddedDataReader.ReadInt32(6872) And &HFFFFFFFFL) Then
+        If If(_permissionKeys.Contains(EmbeddedStringReader.ReadString(16844)), 1, 0) = EmbeddedDataReader.ReadInt32(6856) And (Operators.CompareString(_permissionKeys, EmbeddedStringReader.ReadString(19368), EmbeddedDataReader.ReadInt32(6860) <> 0) And &HFFFFFFFFL) > (EmbeddedDataReader.ReadInt32(6864) And &HFFFFFFFFL) And (Operators.CompareString(_permissionKeys, EmbeddedStringReader.ReadString(17942), EmbeddedDataReader.ReadInt32(6868) <> 0) And &HFFFFFFFFL) > (EmbeddedDataReader.ReadInt32(6872) And &HFFFFFFFFL) Then
             nodo = CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(17012), lPermiso, EmbeddedStringReader.ReadString(27515)), EmbeddedStringReader.ReadString(27526))
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(27565), EmbeddedStringReader.ReadString(16929), EmbeddedStringReader.ReadString(27572)), EmbeddedStringReader.ReadString(27587)))
             nodo.Nodes.Add(CrearPermiso(New Permisos(EmbeddedStringReader.ReadString(27565), EmbeddedStringReader.ReadString(16929), EmbeddedStringReader.ReadString(27622)), EmbeddedStringReader.ReadString(27659)))

@@ -87,7 +87,7 @@ Partial Public Class frmAyuda
             ' A text longer than 5 characters overrides the mode chosen from the code. "tpv" is
             ' checked before "gratisoft", so a text holding both selects TPV.
             If texto.Length > 5 Then
-                _audioFileName = texto
+                _programDescription = texto
                 If texto.ToLower.Contains("tpv") Then
                     Me._previewMode = "TPV"
                 ElseIf texto.ToLower.Contains("gratisoft") Then
@@ -96,17 +96,17 @@ Partial Public Class frmAyuda
                     Me._previewMode = "Solver"
                 End If
                 ' The first matching keyword wins. "panda avg dos" gives Antivirus, not Seguridad.
-                If _audioFileName.ToLower.Contains("antivirus") Or
-                        _audioFileName.ToLower.Contains("panda") Or
-                        _audioFileName.ToLower.Contains("avg") Then
+                If _programDescription.ToLower.Contains("antivirus") Or
+                        _programDescription.ToLower.Contains("panda") Or
+                        _programDescription.ToLower.Contains("avg") Then
                     _selectedCategoryId = AyudasTipoProgramas.Antivirus
-                ElseIf _audioFileName.ToLower.Contains("dos") Or
-                        _audioFileName.ToLower.Contains("seguridad") Or
-                        _audioFileName.ToLower.Contains("cuatro") Then
+                ElseIf _programDescription.ToLower.Contains("dos") Or
+                        _programDescription.ToLower.Contains("seguridad") Or
+                        _programDescription.ToLower.Contains("cuatro") Then
                     _selectedCategoryId = AyudasTipoProgramas.Seguridad
-                ElseIf _audioFileName.ToLower.Contains("crm") Then
+                ElseIf _programDescription.ToLower.Contains("crm") Then
                     _selectedCategoryId = AyudasTipoProgramas.CRM
-                ElseIf _audioFileName.ToLower.Contains("gestiones") Then
+                ElseIf _programDescription.ToLower.Contains("gestiones") Then
                     _selectedCategoryId = AyudasTipoProgramas.GestionesInternas
                 Else
                     _selectedCategoryId = AyudasTipoProgramas.Desconocido
@@ -242,12 +242,12 @@ Partial Public Class frmAyuda
 
             frTextoAudio.Visible = Not False
 
-            ' This runs once per marked change, because _esNuevo is reset right after.
-            If _esNuevo = True Then
-                Dim sql = "select * from " & _audioPath & " where idCategoria=" & v.IdCategoria & " and idTipoPrograma=" & _anchoMinimo
+            ' This runs once per marked change, because _copyBranchMarked is reset right after.
+            If _copyBranchMarked = True Then
+                Dim sql = "select * from " & _treeTableName & " where idCategoria=" & v.IdCategoria & " and idTipoPrograma=" & _copyBranchId
                 _database.GrabacionBD(sql)
                 Dim exito = ejecutarAzure(sql)
-                _esNuevo = False
+                _copyBranchMarked = False
 
                 MsgBox("Categoria de recursos actualizada correctamente. ", vbInformation, addSignature)
                 ClearSearch(Button8, EventArgs.Empty)

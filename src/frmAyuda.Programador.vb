@@ -11,7 +11,7 @@ Partial Public Class frmAyuda
             If Resultado = MsgBoxResult.Yes Then
                 ' Doubling single quotes lets the question contain apostrophes inside the SQL
                 ' literal.
-                _database.GrabacionBD("UPDATE " & _audioPath & " SET  PreguntaRelacionada='" & txtPreguntaCliente.Text.Replace("'", "''") & "' WHERE IdPreguntaSecundario=" & lblIdPadre.Tag)
+                _database.GrabacionBD("UPDATE " & _treeTableName & " SET  PreguntaRelacionada='" & txtPreguntaCliente.Text.Replace("'", "''") & "' WHERE IdPreguntaSecundario=" & lblIdPadre.Tag)
                 LoadProgramData()
                 ' Clearing first keeps the rebuilt tree from appending to the old nodes.
                 trvEnlaces.Nodes.Clear()

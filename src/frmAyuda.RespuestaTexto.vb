@@ -38,7 +38,7 @@ Partial Public Class frmAyuda
             'Actualizamos en toda la cadena de padres
             Dim camposID(5) As String
             camposID(0) = "UPDATE CNT_ARBOL"
-            camposID(1) = _audioPath
+            camposID(1) = _treeTableName
             camposID(2) = " SET TEXTORESPUESTA = "
             camposID(3) = nuevoId
             camposID(4) = " WHERE FECHABAJA IS NULL AND IDREFERENCIA = "
@@ -144,7 +144,7 @@ Partial Public Class frmAyuda
             ' Keeps the text before the first " / ". A label without that separator is used whole.
             Dim nombreCliente As String = Split(lblNomCliente.Text, " / ")(0)
             ' With a client, the subject carries the email address instead of the name.
-            If _hasCliente = True Then
+            If _greetByEmail = True Then
                 nombreCliente = txtEmail.Text
             End If
             Dim respuesta1 = txtRespuestaTexto.Text
@@ -264,8 +264,8 @@ Partial Public Class frmAyuda
                 txtAnterior.Text = ""
             End If
             txtPreguntaCliente.Text = e.Node.Text
-            _attachmentPath = e.Node.Text
-            _maxRetries = valorCategoria.idRespuesta
+            _previousBranchName = e.Node.Text
+            _previousAnswerId = valorCategoria.idRespuesta
             frTextoAudio.Visible = True
         End If
         _selectionHandled = True

@@ -6,7 +6,7 @@ Partial Public Class frmAyuda
     Private Sub LoadSendHistory()
         Dim sSQLRHistoricoEnvios As String
         sSQLRHistoricoEnvios = ""
-        sSQLRHistoricoEnvios = "SELECT TIPO_DESTINATARIO, COD_DESTINATARIO, DESCRIPCION, FECHA, HORA, DIRECCION, COD_PREGUNTA, COD_RESPUESTA FROM [HistoricoEnvios] WHERE " & _audioPath & " = ''" & _audioPath & "'' " & _audioPath & " ( " & _audioPath & " ( DIRECCION = ''" & Replace(txtEmail.Text.Trim, "'", "''") & ""
+        sSQLRHistoricoEnvios = "SELECT TIPO_DESTINATARIO, COD_DESTINATARIO, DESCRIPCION, FECHA, HORA, DIRECCION, COD_PREGUNTA, COD_RESPUESTA FROM [HistoricoEnvios] WHERE " & _treeTableName & " = ''" & _treeTableName & "'' " & _treeTableName & " ( " & _treeTableName & " ( DIRECCION = ''" & Replace(txtEmail.Text.Trim, "'", "''") & ""
 
         If _database.idCliente > 0 Then
             If _isLoaded Then
@@ -84,7 +84,7 @@ Partial Public Class frmAyuda
             'Meto el valor de la pregunta en la base de datos
             Dim resCodNumPregunta As Integer
             Dim sSQLUpdate As String
-            sSQLUpdate = "Update " & _audioPath & " set " & cod_respuesta & " Where cod = " & lblIdPadre.Tag
+            sSQLUpdate = "Update " & _treeTableName & " set " & cod_respuesta & " Where cod = " & lblIdPadre.Tag
             resCodNumPregunta = _database.GrabacionBD(sSQLUpdate)
 
             ejecutarAzure(sSQLUpdate)
@@ -109,7 +109,7 @@ Partial Public Class frmAyuda
         GetParentId = 0
 
         Dim sSQL As String
-        sSQL = "Select NUMCLIENTE from " & _audioPath & " where COD_PREGUNTA = " & lblIdPadre.Tag
+        sSQL = "Select NUMCLIENTE from " & _treeTableName & " where COD_PREGUNTA = " & lblIdPadre.Tag
         'aqui vamos a hacer una consulta a la BBDD de la consulta que tenemos
         Dim oTabla As DataTableReader
         oTabla = _database.ConsultaBD_DataTableReader(sSQL)
@@ -144,7 +144,7 @@ Partial Public Class frmAyuda
             If resultado = MsgBoxResult.Yes Then
                 'Meto el valor de la pregunta en la base de datos
                 Dim resCodNumPregunta As Integer
-                resCodNumPregunta = _database.GrabacionBD("Update " & _audioPath & " set LEIDO = true Where cod = " & lblIdPadre.Tag)
+                resCodNumPregunta = _database.GrabacionBD("Update " & _treeTableName & " set LEIDO = true Where cod = " & lblIdPadre.Tag)
 
                 Dim re As Integer = _database.GrabacionBD("Update " & _answerTableName & "" & txtRespuestaCliente.Tag)
 
@@ -169,7 +169,7 @@ Partial Public Class frmAyuda
 
                 'Sentencia SQL que pongo segun el resultado
                 If resultado = MsgBoxResult.Yes Then
-                    _database.GrabacionBD("Update " & _audioPath & " set LEIDO = true Where cod = " & lblIdPadre.Tag)
+                    _database.GrabacionBD("Update " & _treeTableName & " set LEIDO = true Where cod = " & lblIdPadre.Tag)
                     'Podria actualizar mis ultimos conocimientos con resultados diferentes
                     LoadProgramData()
                     trvEnlaces.Nodes.Clear()

@@ -22,7 +22,7 @@ Partial Public Class frmAyuda
         _codigoCliente = _codCliente
         _isLoaded = _bd IsNot Nothing
         ' The employee's permission keys, which the permission tree is built from.
-        _currentAnswer = _empleadoAcceso.permisos
+        _permissionKeys = _empleadoAcceso.permisos
         _bindingEnlaces = New BindingSource
         InitializeComponent()
         Dim colorF As New Redimensionar.Colorear(_database.conexion, _utilities.disco_num, _utilities.proc)
@@ -60,7 +60,7 @@ Partial Public Class frmAyuda
             frFirmasSolver.Visible = EmbeddedDataReader.ReadInt32(5664) <> 0
             frFirmasSolver.BackColor = Color.Yellow
         End If
-        ' The order matters: LoadProgramData sets _audioPath and fills _dataSet, and both the
+        ' The order matters: LoadProgramData sets _treeTableName and fills _dataSet, and both the
         ' combo lists and LoadLinkNodes depend on them.
         colorcarPaneles()
         ResetState()
@@ -74,7 +74,7 @@ Partial Public Class frmAyuda
         LoadAudioNodes(EmbeddedDataReader.ReadInt32(5676), Nothing)
         ResetView()
         ' This is taken after the layout steps above, so it holds the text box's final position.
-        _dragStartPoint = txtRespuestaCliente.Location
+        _animationTarget = txtRespuestaCliente.Location
         If _codigoCliente > EmbeddedDataReader.ReadInt32(5680) Then LoadSendHistory()
     End Sub
 
@@ -87,12 +87,12 @@ Partial Public Class frmAyuda
         cbTipoPrograma.Items.Clear()
         ' These comparisons use the same strings that LoadProgramData assigns in its first two
         ' cases. Any other product gets only the shared first entry.
-        If _audioPath.ToLower() = EmbeddedStringReader.ReadString(7002) Then
+        If _treeTableName.ToLower() = EmbeddedStringReader.ReadString(7002) Then
             cbTipoPrograma.Items.Add(EmbeddedStringReader.ReadString(6934))
             cbTipoPrograma.Items.Add(EmbeddedStringReader.ReadString(7039))
             cbTipoPrograma.Items.Add(EmbeddedStringReader.ReadString(7046))
             cbTipoPrograma.Items.Add(EmbeddedStringReader.ReadString(7061))
-        ElseIf _audioPath.ToLower() = EmbeddedStringReader.ReadString(7072) Then
+        ElseIf _treeTableName.ToLower() = EmbeddedStringReader.ReadString(7072) Then
             cbTipoPrograma.Items.Add(EmbeddedStringReader.ReadString(6934))
             cbTipoPrograma.Items.Add(EmbeddedStringReader.ReadString(7113))
             cbTipoPrograma.Items.Add(EmbeddedStringReader.ReadString(7138))
@@ -189,45 +189,45 @@ Partial Public Class frmAyuda
         Dim consulta As String
         Dim adaptador As SqliteDataAdapter
         ' Only offsets 0 to 6 set the fields. Any other value leaves the previous values, and on
-        ' first use _audioPath stays Nothing, so ToLower in CargarCombosEnlaces would throw.
+        ' first use _treeTableName stays Nothing, so ToLower in CargarCombosEnlaces would throw.
         Select Case _selectedCategoryId - EmbeddedDataReader.ReadInt32(5784)
             Case 0
-                _audioPath = EmbeddedStringReader.ReadString(7002)
+                _treeTableName = EmbeddedStringReader.ReadString(7002)
                 _answerTableName = EmbeddedStringReader.ReadString(7353)
                 lblNomArbol.Text = EmbeddedStringReader.ReadString(7388)
                 _condicionArbol = EmbeddedStringReader.ReadString(7409)
             Case 1
-                _audioPath = EmbeddedStringReader.ReadString(7072)
+                _treeTableName = EmbeddedStringReader.ReadString(7072)
                 _answerTableName = EmbeddedStringReader.ReadString(7444)
                 lblNomArbol.Text = EmbeddedStringReader.ReadString(7483)
                 _condicionArbol = EmbeddedStringReader.ReadString(7520)
             Case 2
-                _audioPath = EmbeddedStringReader.ReadString(7559)
+                _treeTableName = EmbeddedStringReader.ReadString(7559)
                 _answerTableName = EmbeddedStringReader.ReadString(7600)
                 lblNomArbol.Text = EmbeddedStringReader.ReadString(7639)
                 _condicionArbol = EmbeddedStringReader.ReadString(7674)
             Case 3
-                _audioPath = EmbeddedStringReader.ReadString(7713)
+                _treeTableName = EmbeddedStringReader.ReadString(7713)
                 _answerTableName = EmbeddedStringReader.ReadString(7754)
                 lblNomArbol.Text = EmbeddedStringReader.ReadString(7793)
                 _condicionArbol = EmbeddedStringReader.ReadString(7822)
             Case 4
-                _audioPath = EmbeddedStringReader.ReadString(7861)
+                _treeTableName = EmbeddedStringReader.ReadString(7861)
                 _answerTableName = EmbeddedStringReader.ReadString(7902)
                 lblNomArbol.Text = EmbeddedStringReader.ReadString(7941)
                 _condicionArbol = EmbeddedStringReader.ReadString(7978)
             Case 5
-                _audioPath = EmbeddedStringReader.ReadString(8017)
+                _treeTableName = EmbeddedStringReader.ReadString(8017)
                 _answerTableName = EmbeddedStringReader.ReadString(8058)
                 lblNomArbol.Text = EmbeddedStringReader.ReadString(8097)
                 _condicionArbol = EmbeddedStringReader.ReadString(8148)
             Case 6
-                _audioPath = EmbeddedStringReader.ReadString(8187)
+                _treeTableName = EmbeddedStringReader.ReadString(8187)
                 _answerTableName = EmbeddedStringReader.ReadString(8228)
                 lblNomArbol.Text = EmbeddedStringReader.ReadString(8267)
                 _condicionArbol = EmbeddedStringReader.ReadString(8292)
         End Select
-        consulta = EmbeddedStringReader.ReadString(8331) & _audioPath & EmbeddedStringReader.ReadString(9115)
+        consulta = EmbeddedStringReader.ReadString(8331) & _treeTableName & EmbeddedStringReader.ReadString(9115)
         adaptador = New SqliteDataAdapter(consulta, _database.conexion)
         _dataSet = New DataSet(EmbeddedStringReader.ReadString(9232))
         _dataSet.Reset()

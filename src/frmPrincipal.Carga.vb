@@ -47,7 +47,7 @@ Partial Public Class frmPrincipal
         End If
         ApplyLegendColors()
         LoadAllAnswers()
-        _lastMousePosition = txtRespuestaCliente.Location
+        _animationTarget = txtRespuestaCliente.Location
         SearchPreguntas()
     End Sub
 
@@ -93,7 +93,7 @@ Partial Public Class frmPrincipal
             lblNomCliente.Text = EmbeddedStringReader.ReadString(10840)
             lblNomCliente.Tag = EmbeddedDataReader.ReadInt32(10880)
         End If
-        _allowEditing = EmbeddedDataReader.ReadInt32(10884) <> 0
+        _greetByEmail = EmbeddedDataReader.ReadInt32(10884) <> 0
 
     End Sub
 
@@ -115,8 +115,8 @@ Partial Public Class frmPrincipal
         cmdColorFondo.ForeColor = System.Drawing.Color.White
         cmdColorLetra.BackColor = System.Drawing.Color.Transparent
         cmdColorLetra.ForeColor = System.Drawing.Color.RoyalBlue
-        _answerSearchText = GetDefaultAnswer()
-        lblTitRespuesta.Text = EmbeddedStringReader.ReadString(10883) & _answerSearchText
+        _respuestaActual = GetDefaultAnswer()
+        lblTitRespuesta.Text = EmbeddedStringReader.ReadString(10883) & _respuestaActual
         Me.SetPanelsVisible(EmbeddedDataReader.ReadInt32(10896) <> 0)
         cmdAyuda.Visible = EmbeddedDataReader.ReadInt32(10900) <> 0
         cmdYoutube.Visible = EmbeddedDataReader.ReadInt32(10904) <> 0
@@ -166,9 +166,9 @@ Partial Public Class frmPrincipal
     End Sub
 
     Private Sub HandleNewAnswerClick(sender As Object, e As EventArgs) Handles cmdNuevo.Click
-        ' HandleSaveAnswerClick requests new ids only while _confirmDeletes is set, so this flag,
+        ' HandleSaveAnswerClick requests new ids only while _isNewAnswer is set, so this flag,
         ' set here and reset by HandleCancelClick, gates that step.
-        _confirmDeletes = EmbeddedDataReader.ReadInt32(10928) <> 0
+        _isNewAnswer = EmbeddedDataReader.ReadInt32(10928) <> 0
         Me.SetPanelsVisible(EmbeddedDataReader.ReadInt32(10932) <> 0)
         txtPregunta.Text = ""
         txtRespuesta.Text = ""
@@ -178,7 +178,7 @@ Partial Public Class frmPrincipal
     Private Sub HandleCancelClick(sender As Object, e As EventArgs) Handles cmdCancelar.Click
         SetPanelsVisible(EmbeddedDataReader.ReadInt32(10936) <> 0)
 
-        _confirmDeletes = EmbeddedDataReader.ReadInt32(10940) <> 0
+        _isNewAnswer = EmbeddedDataReader.ReadInt32(10940) <> 0
     End Sub
 
 
@@ -234,14 +234,14 @@ Partial Public Class frmPrincipal
         If ValidateAnswerInputs() = False Then Exit Sub
 
 
-        If _confirmDeletes Then
+        If _isNewAnswer Then
             Codigo_Correspondencia = GetNextRespuestaId()
             CodArbolRegeneracion = GetNextPreguntaId()
         End If
 
 
         ' The chunks are written before the question row, and both share CodArbolRegeneracion.
-        ' When _confirmDeletes is False, both ids keep their Long default of 0.
+        ' When _isNewAnswer is False, both ids keep their Long default of 0.
         SaveAnswerInChunks(txtRespuesta.Text, CodArbolRegeneracion)
 
 
@@ -254,10 +254,10 @@ Partial Public Class frmPrincipal
         Dim ok As Integer = _database.Insert_BD_Local(EmbeddedStringReader.ReadString(38310), Txtsql, "")
 
         ClearInputs()
-        ' LoadAllAnswers runs while _confirmDeletes is still set. The HandleCancelClick call after
+        ' LoadAllAnswers runs while _isNewAnswer is still set. The HandleCancelClick call after
         ' it hides the edit panels and resets the flag, so these two steps must stay in this
         ' order.
-        If _confirmDeletes Then LoadAllAnswers()
+        If _isNewAnswer Then LoadAllAnswers()
         HandleCancelClick(cmdCancelar, EventArgs.Empty)
     End Sub
 

@@ -21,12 +21,12 @@ Partial Public Class frmPrincipal
             ' and above) keep the previous value, and while none has been set yet the TPV option
             ' is checked.
             Case 1 To 5, 7 To 10, 13 To 16, 22
-                _answerText = "SOLVER"
+                _programKind = "SOLVER"
             Case 6, 17 To 21, 23 To 29
-                _answerText = "TPV"
+                _programKind = "TPV"
         End Select
 
-        If _answerText = "SOLVER" Then
+        If _programKind = "SOLVER" Then
             optSolver.Checked = True
         Else
             PosOption.Checked = True

@@ -16,11 +16,11 @@ Partial Public Class frmPrincipal
             Else
                 If gridRespuestas.Rows(e.RowIndex).Cells("colRespuesta").Value.ToString <> "" Then
                     lblMensajeEnviado.Visible = True
-                    _showHelpHints = txtRespuestaCliente.Text.Length > 1
+                    _concatenateAnswer = txtRespuestaCliente.Text.Length > 1
                     If txtRespuestaCliente.Text.Length > 1 Then
                         Select Case MsgBox("¿Quieres concatenar esta respuesta con la escrita anteriormente?", MsgBoxStyle.YesNo, "Ejemplo Software")
                             Case MsgBoxResult.No
-                                _showHelpHints = False
+                                _concatenateAnswer = False
                         End Select
                     End If
                     lblMovRespuesta.Text = CStr(gridRespuestas.Rows(e.RowIndex).Cells("colRespuesta").Value)
@@ -59,7 +59,7 @@ Partial Public Class frmPrincipal
         If txtPreguntaCliente.Tag Is Nothing Or txtPreguntaCliente.Text = "" Then
             txtPreguntaCliente.Tag = idProblema
         Else
-            If _showHelpHints Then
+            If _concatenateAnswer Then
                 txtPreguntaCliente.Tag = idProblema
             End If
         End If
@@ -71,9 +71,9 @@ Partial Public Class frmPrincipal
     Private Sub StartAnswerAnimation()
         Dim puntoSup As Point
         puntoSup = lblMovRespuesta.Location
-        _dragStartX = CDbl(_lastMousePosition.Y - puntoSup.Y) / (_lastMousePosition.X - puntoSup.X)
-        _dragStartY = _lastMousePosition.Y - _dragStartX * _lastMousePosition.X
-        If puntoSup.X > _lastMousePosition.X Then
+        _animationSlope = CDbl(_animationTarget.Y - puntoSup.Y) / (_animationTarget.X - puntoSup.X)
+        _animationIntercept = _animationTarget.Y - _animationSlope * _animationTarget.X
+        If puntoSup.X > _animationTarget.X Then
             _movementStep = -15
         Else
             _movementStep = 15
@@ -82,11 +82,11 @@ Partial Public Class frmPrincipal
     End Sub
 
     Private Sub AnimateAnswerTick(sender As Object, e As EventArgs) Handles tmrMovimiento.Tick
-        If _movementStep > 0 And lblMovRespuesta.Left > _lastMousePosition.X Or
-            _movementStep < 0 And lblMovRespuesta.Left < _lastMousePosition.X Then
+        If _movementStep > 0 And lblMovRespuesta.Left > _animationTarget.X Or
+            _movementStep < 0 And lblMovRespuesta.Left < _animationTarget.X Then
             tmrMovimiento.Enabled = False
             lblMovRespuesta.Visible = False
-            If _showHelpHints Then
+            If _concatenateAnswer Then
                 txtRespuestaCliente.Text = txtRespuestaCliente.Text & separadorFraseRespuesta & lblMovRespuesta.Text
             Else
                 txtRespuestaCliente.Text = lblMovRespuesta.Text
@@ -94,7 +94,7 @@ Partial Public Class frmPrincipal
             End If
         Else
             lblMovRespuesta.Left = lblMovRespuesta.Left + _movementStep
-            lblMovRespuesta.Top = _dragStartX * lblMovRespuesta.Left + _dragStartY
+            lblMovRespuesta.Top = _animationSlope * lblMovRespuesta.Left + _animationIntercept
         End If
     End Sub
 
@@ -110,8 +110,8 @@ Partial Public Class frmPrincipal
             Dim direcComentario As String
             Dim eCorreo As New EnvioEmail.EnviarCorreo(_database, _utilities, _isInitialized)
             direcComentario = Split(Me.lblNomCliente.Text, separadorCadenas)(ubicacionEmailsCliente)
-            If _allowEditing Then direcComentario = txtEmail.Text
-            eCorreo.EnviarMensajeAsistencia(txtEmail.Text, "Respuesta a tu pregunta: " & direcComentario, txtPreguntaCliente.Text, txtRespuestaCliente.Text, _answerText, Nothing)
+            If _greetByEmail Then direcComentario = txtEmail.Text
+            eCorreo.EnviarMensajeAsistencia(txtEmail.Text, "Respuesta a tu pregunta: " & direcComentario, txtPreguntaCliente.Text, txtRespuestaCliente.Text, _programKind, Nothing)
             If lblNomCliente.Tag > 0 Then
                 eCorreo.GuardarHistoricoEnvios(CLng(lblNomCliente.Tag), "Asistencia al cliente", txtEmail.Text, "", CLng(_employeeAccess.codigo), CLng(txtPreguntaCliente.Tag), CLng(txtRespuestaCliente.Tag))
             End If
@@ -172,8 +172,8 @@ Partial Public Class frmPrincipal
         frEliminar.Height = frSeleccionRespuesta.Height
         frEliminar.Visible = True
         frBotones.Visible = False
-        _startupFormId = idProblema
-        _lastLoadedId = idResolucion
+        _problemIdToDelete = idProblema
+        _resolutionIdToDelete = idResolucion
         lblDescripcion.Text = cliente & " He obtenido la siguiente respuesta: " & respuesta
 
     End Sub
@@ -185,8 +185,8 @@ Partial Public Class frmPrincipal
 
     Private Sub ConfirmDeleteAnswer(sender As Object, e As EventArgs) Handles cmdEliminarProveedor.Click
         Dim n As Integer
-        n = _database.Delete_BD_Local("Problemas", "codigo=" & _startupFormId)
-        _database.Delete_BD_Local("Problemas_historial_solucion", "codigo=" & _lastLoadedId)
+        n = _database.Delete_BD_Local("Problemas", "codigo=" & _problemIdToDelete)
+        _database.Delete_BD_Local("Problemas_historial_solucion", "codigo=" & _resolutionIdToDelete)
         ClearInputs()
         LoadAllAnswers()
         frEliminar.Visible = False
@@ -198,19 +198,19 @@ Partial Public Class frmPrincipal
     End Sub
 
     Private Sub HandleEmailTextChanged(sender As Object, e As EventArgs) Handles txtEmail.TextChanged
-        Me._allowEditing = True
+        Me._greetByEmail = True
         lblMensajeEnviado.Visible = False
     End Sub
 
     Private Sub OnSolverOptionChanged(sender As Object, e As EventArgs) Handles optSolver.CheckedChanged
         If _isInitialized Then
-            If optSolver.Checked Then _answerText = cTipoSolverSolver
+            If optSolver.Checked Then _programKind = cTipoSolverSolver
         End If
     End Sub
 
     Private Sub OnTpvOptionChanged(sender As Object, e As EventArgs) Handles PosOption.CheckedChanged
         If _isInitialized Then
-            If PosOption.Checked Then _answerText = cTipoSolverTPV
+            If PosOption.Checked Then _programKind = cTipoSolverTPV
         End If
     End Sub
 

@@ -9,28 +9,28 @@ Partial Public Class frmPrincipal
     ''' These values are read by field initializers, which run when the form is constructed and
     ''' before the constructor body. They are already set when ApplyLayoutAndTheme is called.
     ''' </summary>
-    Dim _startupFormId As Long = EmbeddedResources.EmbeddedDataReader.ReadInt32(14500)
+    Dim _problemIdToDelete As Long = EmbeddedResources.EmbeddedDataReader.ReadInt32(14500)
     ''' <summary>
     ''' A 32-bit value read into a Long. Widening it cannot overflow.
     ''' </summary>
-    Dim _lastLoadedId As Long = EmbeddedResources.EmbeddedDataReader.ReadInt32(14504)
-    Dim _lastMousePosition As Point
-    Dim _dragStartX As Double
-    Dim _dragStartY As Double
+    Dim _resolutionIdToDelete As Long = EmbeddedResources.EmbeddedDataReader.ReadInt32(14504)
+    Dim _animationTarget As Point
+    Dim _animationSlope As Double
+    Dim _animationIntercept As Double
     Dim _movementStep As Integer
     ''' <summary>
     ''' Any nonzero stored value turns the flag on. Only zero turns it off. The same rule applies to
     ''' every Boolean read this way below.
     ''' </summary>
-    Dim _showHelpHints As Boolean = (EmbeddedResources.EmbeddedDataReader.ReadInt32(14508) <> 0)
-    Dim _allowEditing As Boolean = (EmbeddedResources.EmbeddedDataReader.ReadInt32(14512) <> 0)
+    Dim _concatenateAnswer As Boolean = (EmbeddedResources.EmbeddedDataReader.ReadInt32(14508) <> 0)
+    Dim _greetByEmail As Boolean = (EmbeddedResources.EmbeddedDataReader.ReadInt32(14512) <> 0)
     ''' <summary>
     ''' Starts as an empty string rather than Nothing, so string members can be called on it before
     ''' any search has run.
     ''' </summary>
     Dim _searchText As String = ""
-    Dim _answerSearchText As String = ""
-    Dim _confirmDeletes As Boolean = (EmbeddedResources.EmbeddedDataReader.ReadInt32(14516) <> 0)
+    Dim _respuestaActual As String = ""
+    Dim _isNewAnswer As Boolean = (EmbeddedResources.EmbeddedDataReader.ReadInt32(14516) <> 0)
     Dim _autoSaveEnabled As Boolean = (EmbeddedResources.EmbeddedDataReader.ReadInt32(14520) <> 0)
 
     ''' <summary>
@@ -39,7 +39,7 @@ Partial Public Class frmPrincipal
     ''' </summary>
     Dim _answersBindingSource As New BindingSource
     Dim _questionText As String = ""
-    Dim _answerText As String = ""
+    Dim _programKind As String = ""
     Dim _isInitialized As Boolean = (EmbeddedResources.EmbeddedDataReader.ReadInt32(14524) <> 0)
     Dim _isLegacyConnection As Boolean = (EmbeddedResources.EmbeddedDataReader.ReadInt32(14528) <> 0)
     Dim _databaseKind As String = EmbeddedResources.EmbeddedStringReader.ReadString(36583)
