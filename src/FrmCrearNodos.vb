@@ -138,7 +138,7 @@ Public Class FrmCrearNodos
         'damos de baja el nodo.. 
         If IdCategoriaPadre > 0 Then
             Dim SQL As String = "SQL_ACTUALIZAR " & nom_tabla & " SQL_ASIGNAR_PADRE " & IdCategoriaPadre
-            Dim idretorno As Integer = bd.GrabacionBD(SQL)
+            bd.GrabacionBD(SQL)
             ejecutarComando(SQL)
             MsgBox("MENSAJE_REGISTRO_BORRADO", vbInformation + vbOKOnly)
             DialogResult = Windows.Forms.DialogResult.OK
@@ -175,8 +175,6 @@ Public Class FrmCrearNodos
     ''' On failure it shows the exception text and returns False.
     ''' </summary>
     Public Function AbrirConexionNuevo(ByRef conexion As SqliteConnection) As Boolean
-        Dim miAdaptador As SqliteDataAdapter
-
         Dim cPool As String = "CADENA_CONEXION_PLACEHOLDER"
         conexion = New SqliteConnection(cPool)
 
@@ -185,7 +183,7 @@ Public Class FrmCrearNodos
         Try
             conexion.Open()
         Catch exc As Exception
-            Dim rslt = MsgBox(exc.ToString, vbOK)
+            MsgBox(exc.ToString, vbOK)
             _resultado = False
         End Try
         Return _resultado
@@ -202,9 +200,9 @@ Public Class FrmCrearNodos
                      "', '" & txtNomNodo.Text.Replace("'", "''") & _
                      "', '" & 0 & "', '" & idRespuestaAnt & _
                      "', '" & cbPrograma.SelectedIndex & "', '" & cbTipoPrograma.SelectedIndex & " SQL_CIERRE_VALORES"
-        Dim iresult As Integer = bd.GrabacionBD(SQL)
+        bd.GrabacionBD(SQL)
         ejecutarComando(SQL)
-        Dim result = MsgBox("MENSAJE_REGISTRO_CREADO", vbInformation + vbOKOnly)
+        MsgBox("MENSAJE_REGISTRO_CREADO", vbInformation + vbOKOnly)
         DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub
@@ -218,21 +216,21 @@ Public Class FrmCrearNodos
         cbPrograma.Items.Add("OPCION_1")
         cbPrograma.Items.Add("PROGRAMA_2")
         cbPrograma.Items.Add("PROGRAMA_3")
-        Dim i As Integer = cbPrograma.Items.Add("PROGRAMA_4")
+        cbPrograma.Items.Add("PROGRAMA_4")
 
         cbTipoPrograma.Items.Clear()
         If nom_tabla.ToLower = "tabla_arbol_1" Then
-            i = cbTipoPrograma.Items.Add("OPCION_1")
-            i = cbTipoPrograma.Items.Add("TIPO_1_2")
-            i = cbTipoPrograma.Items.Add("TIPO_1_3")
+            cbTipoPrograma.Items.Add("OPCION_1")
+            cbTipoPrograma.Items.Add("TIPO_1_2")
+            cbTipoPrograma.Items.Add("TIPO_1_3")
             cbTipoPrograma.Items.Add("TIPO_1_4")
         ElseIf nom_tabla.ToLower = "tabla_arbol_2" Then
             cbTipoPrograma.Items.Add("OPCION_1")
             cbTipoPrograma.Items.Add("TIPO_2_2")
             cbTipoPrograma.Items.Add("TIPO_2_3")
-            i = cbTipoPrograma.Items.Add("TIPO_2_4")
+            cbTipoPrograma.Items.Add("TIPO_2_4")
         Else
-            i = cbTipoPrograma.Items.Add("OPCION_1")
+            cbTipoPrograma.Items.Add("OPCION_1")
         End If
         cbPrograma.SelectedIndex = 0
         cbTipoPrograma.SelectedIndex = 0

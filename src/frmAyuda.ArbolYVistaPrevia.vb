@@ -30,17 +30,16 @@ Partial Public Class frmAyuda
 
 
     ''' <summary>
-    ''' This call runs before the prompt, so it runs even when the user answers No. 36 + 256 means
-    ''' Yes/No with a question icon, with No as the default button.
+    ''' This call runs before the prompt, so it runs even when the user answers No.
     ''' </summary>
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         CargarPermisosUsuario()
-        Dim result As MsgBoxResult = MsgBox("Desea Grabar los Cambios?", 36 + 256, "Grabacion")
+        Dim result As MsgBoxResult = MsgBox("Desea Grabar los Cambios?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2, "Grabacion")
         If result = MsgBoxResult.Yes Then
 
             GrabarArbol()
 
-            Dim result1 As MsgBoxResult = MsgBox("Cambios Grabados", 32 + 256)
+            MsgBox("Cambios Grabados", MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2)
         End If
     End Sub
 
@@ -61,14 +60,12 @@ Partial Public Class frmAyuda
 
             ' Doubling single quotes keeps names with apostrophes inside the SQL literal. posicion
             ' and nodo_original are always saved as 0.
-            Dim consulta = "insert into arbol (id, padre, posicion,nombre,nodo_original) values (" + CStr(idNodo) + "," + CStr(0) + ",0,'" + n.Text.Replace("'", "''") + "'," + CStr(0) + ")"
-            Dim resultfilas = _database.GrabacionBD(consulta)
+            Dim consulta = "insert into arbol (id, padre, posicion,nombre,nodo_original) values (" + CStr(idNodo) + ",0,0,'" + n.Text.Replace("'", "''") + "',0)"
+            _database.GrabacionBD(consulta)
             ' The parent row is inserted before its children, so the children both reference its
             ' id and count it in the next max(id).
             IncluirNodosHijosArbol(n, idNodo)
         Next
-
-        Return
 
     End Sub
     ''' <summary>
@@ -84,8 +81,8 @@ Partial Public Class frmAyuda
                 idNodo = nuevoIdArbol()
                 t.Tag = idNodo
 
-                Dim consulta = "insert into arbol (id, padre, posicion,nombre,nodo_original) values (" + CStr(idNodo) + "," + CStr(idNodoPadre) + ",0,'" + t.Text.Replace("'", "''") + "'," + CStr(0) + ")"
-                Dim resultfilas = _database.GrabacionBD(consulta)
+                Dim consulta = "insert into arbol (id, padre, posicion,nombre,nodo_original) values (" + CStr(idNodo) + "," + CStr(idNodoPadre) + ",0,'" + t.Text.Replace("'", "''") + "',0)"
+                _database.GrabacionBD(consulta)
                 IncluirNodosHijosArbol(t, idNodo)
             Next
         End If
@@ -113,8 +110,8 @@ Partial Public Class frmAyuda
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
         ' Deletes every row of the table without asking first.
         Dim consulta As String = "delete from respuestas_al_cliente"
-        Dim resultfilas = _database.GrabacionBD(consulta)
-        MsgBox("Tabla Borrada", 32 + 256)
+        _database.GrabacionBD(consulta)
+        MsgBox("Tabla Borrada", MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2)
 
     End Sub
 
@@ -131,7 +128,7 @@ Partial Public Class frmAyuda
             Panel2.Visible = True
             txtrespuesta.Focus()
         Else
-            Dim result As MsgBoxResult = MsgBox("Selecciona el Nodo Padre", 48 + 256)
+            MsgBox("Selecciona el Nodo Padre", MsgBoxStyle.Exclamation Or MsgBoxStyle.DefaultButton2)
         End If
     End Sub
 
@@ -179,7 +176,7 @@ Partial Public Class frmAyuda
             If File.Exists(ruta) Then
                 Process.Start("", ruta)
             Else
-                Dim result As MsgBoxResult = MsgBox("" & ruta, 48 + 256)
+                MsgBox("" & ruta, MsgBoxStyle.Exclamation Or MsgBoxStyle.DefaultButton2)
             End If
         End If
     End Sub

@@ -70,7 +70,7 @@ Partial Public Class frmAyuda
             Dim cns As String = "Select max(ID) from " & tabl
             Dim OleDA As New SqliteDataAdapter(cns, conex)
             Dim myTable As New DataTable
-            Dim cant As Integer = OleDA.Fill(myTable)
+            OleDA.Fill(myTable)
             conex.Dispose()
 
             Dim myDataReader As DataTableReader = myTable.CreateDataReader
@@ -101,7 +101,7 @@ Partial Public Class frmAyuda
 
             Dim adaptador As New SqliteDataAdapter(cadena, conex)
             Dim myTable As New DataTable
-            Dim examen As Integer = adaptador.Fill(myTable)
+            adaptador.Fill(myTable)
             conex.Dispose()
 
             Dim myDataReader As DataTableReader = myTable.CreateDataReader
@@ -128,7 +128,6 @@ Partial Public Class frmAyuda
     ''' </summary>
     Function AbrirConexionNuevo(ByRef conexion As SqliteConnection) As Boolean
 
-        Dim OleDAconn As SqliteDataAdapter = Nothing
         Dim CadenaConexion As String = classConexion.conexionGeneral.conexion
         conexion = New SqliteConnection(CadenaConexion)
         Dim res As Boolean = True
@@ -136,7 +135,7 @@ Partial Public Class frmAyuda
             conexion.Open()
 
         Catch ex As Exception
-            Dim response As MsgBoxResult = MsgBox(ex.ToString(), MsgBoxStyle.Information)
+            MsgBox(ex.ToString(), MsgBoxStyle.Information)
             res = False
         End Try
 
@@ -146,12 +145,10 @@ Partial Public Class frmAyuda
 
     Private Sub OnPlayTextClick(sender As Object, e As EventArgs) Handles cmdEscuchaPreliminar.Click
 
-        Dim valor As String = ""
-
         If txtTextoAudio.Text.Length > 0 Then
             ReproducirTexto(txtTextoAudio.Text)
         Else
-            Dim response As MsgBoxResult = MsgBox("No hay nada que reproducir", MsgBoxStyle.Information)
+            MsgBox("No hay nada que reproducir", MsgBoxStyle.Information)
 
             txtTextoAudio.Focus()
 
@@ -185,7 +182,7 @@ Partial Public Class frmAyuda
 
             Else
 
-                Dim response As MsgBoxResult = MsgBox("No se ha podido grabar audio.", MsgBoxStyle.Information)
+                MsgBox("No se ha podido grabar audio.", MsgBoxStyle.Information)
 
             End If
         Else
@@ -258,7 +255,7 @@ Partial Public Class frmAyuda
 
     Private Sub OnVelocityKeyPress(sender As Object, e As KeyPressEventArgs)
         Dim dato As New Comprobaciones.Comprobaciones
-        Dim res = dato.textoNumericoDosDecimales(e.KeyChar, sender)
+        dato.textoNumericoDosDecimales(e.KeyChar, sender)
     End Sub
 
 End Class

@@ -37,7 +37,7 @@ Partial Public Class frmAyuda
         If ultId > 1000 Then
             _database.GrabacionBD("INSERT INTO [" & _answerTableName & "] (Id) SELECT " & ultId)
 
-            Dim k As Boolean = ejecutarAzure("INSERT INTO [" & _answerTableName & "] (Id) SELECT " & ultId)
+            ejecutarAzure("INSERT INTO [" & _answerTableName & "] (Id) SELECT " & ultId)
         End If
 
         Dim numeroOrden As Long = GetNextChildId()
@@ -45,9 +45,9 @@ Partial Public Class frmAyuda
         ' Tipo 0 stores this row as an answer; SubmitQuestion writes Tipo 1.
         Dim consulta As String = "INSERT INTO [" & _treeTableName & "] (Orden,Tipo,padre)  SELECT " & numeroOrden & ",0," & lblIdPadre.Tag
 
-        Dim i As Integer = _database.GrabacionBD(consulta)
+        _database.GrabacionBD(consulta)
         ' The cloud result is not checked, so the local row stays even when the cloud write fails.
-        Dim j As Boolean = ejecutarAzure(consulta)
+        ejecutarAzure(consulta)
         RellenaConocimiento(txtRespuestaCliente.Text, numeroOrden)
         EnviarCorreoPablo(txtRespuestaCliente.Text)
         LoadProgramData()
@@ -57,7 +57,7 @@ Partial Public Class frmAyuda
         LoadLinkNodes(idPadrePadre, Nothing)
 
         Panel2.Visible = False
-        Dim respuesta As MsgBoxResult = MsgBox("Se ha insertado una Respuesta", MsgBoxStyle.Exclamation Or MsgBoxStyle.DefaultButton1)
+        MsgBox("Se ha insertado una Respuesta", MsgBoxStyle.Exclamation Or MsgBoxStyle.DefaultButton1)
 
     End Sub
 
@@ -109,12 +109,11 @@ Partial Public Class frmAyuda
 
     Private Sub SubmitQuestion(sender As Object, e As EventArgs) Handles Button7.Click
         Dim consulta As String
-        Dim i As Integer
 
         ' Single quotes are doubled so the question text stays inside the SQL string literal.
         consulta = "INSERT INTO [" & _treeTableName & "] (Texto,Tipo,Padre) SELECT '" & Replace(txtPreguntaCliente.Text, "'", "''") & "',1," & lblIdPadre.Tag
 
-        i = _database.GrabacionBD(consulta)
+        _database.GrabacionBD(consulta)
         ejecutarAzure(consulta)
 
         EnviarCorreoPablo(txtPreguntaCliente.Text)

@@ -22,11 +22,9 @@ Partial Public Class frmAyuda
 
         Dim sentencia As String
 
-        Dim continuar As Integer
-
         ' Consultas para la tabla de arbol
 
-        continuar = _database.GrabacionBD("PRAGMA foreign_keys=on")
+        _database.GrabacionBD("PRAGMA foreign_keys=on")
 
         Consulta = "SELECT NumeroDeNodo, NodoPadre, TextoMostrar, idTematica, idAyuda, idContrato, idCategoria " +
                 "FROM Ayuda WHERE idCliente=" + _treeTableName + " AND TextoMostrar LIKE '%" + Replace(texto, "'", "''") + "%'"
@@ -48,13 +46,13 @@ Partial Public Class frmAyuda
                            "idTematica, idAyuda, idContrato, idCategoria) " & _
                           "VALUES (" +
                           CStr(NodoPadre) + "," + CStr(NumeroDeNodo) + ",'" + Replace(Titulo, "'", "''") + "'," & _
-                          CStr(0) + "," & _
+                          "0," & _
                           CStr(idTematica) + "," & _
                           CStr(idAyuda) + "," & _
                           CStr(idContrato) + "," & _
                           CStr(idCategoria) + ")"
 
-            continuar = _database.GrabacionBD(sentencia)
+            _database.GrabacionBD(sentencia)
 
             ' Guardamos el ultimo creado, para chequear si corresponde crear otro padre.
             If (NodoPadre > 0) Then
@@ -105,7 +103,6 @@ Partial Public Class frmAyuda
         Dim NumeroDeNodo As Integer
 
         Dim sentencia As String
-        Dim continuar As Integer
 
         Consulta = "SELECT NumeroDeNodo, NodoPadre, TextoMostrar, idTematica, idAyuda, idContrato, idCategoria " +
                 "FROM Ayuda WHERE idCliente=" + _treeTableName + " AND NumeroDeNodo=" + CStr(idPadre)
@@ -130,13 +127,13 @@ Partial Public Class frmAyuda
                            "idTematica, idAyuda, idContrato, idCategoria) " & _
                           "VALUES (" +
                           CStr(NodoPadre) + "," + CStr(NumeroDeNodo) + ",'" + Replace(Titulo, "'", "''") + "'," & _
-                          CStr(0) + "," & _
+                          "0," & _
                           CStr(idTematica) + "," & _
                           CStr(idAyuda) + "," & _
                           CStr(idContrato) + "," & _
                           CStr(idCategoria) + ")"
 
-            continuar = _database.GrabacionBD(sentencia)
+            _database.GrabacionBD(sentencia)
             If (NodoPadre > 0) Then
                 If (ExisteNodoPadre(NodoPadre) = False) Then
                     GuardarPadreTablaArbol(NodoPadre)
@@ -155,7 +152,7 @@ Partial Public Class frmAyuda
         Dim sDataAdapter As New SqliteDataAdapter(sDataAdapterStr, _database.conexion)
         _dataSet = New DataSet("Almacen")
         _dataSet.Reset()
-        Dim regs As Integer = sDataAdapter.Fill(_dataSet, "Almacen")
+        sDataAdapter.Fill(_dataSet, "Almacen")
     End Sub
 
     Private Sub SetYellowBackground(ByVal sender As Object, ByVal e As EventArgs) Handles txtBuscar.GotFocus

@@ -149,7 +149,7 @@ Partial Public Class frmAyuda
     Private Sub OpenHelpLink(sender As Object, e As EventArgs)
 
 
-        Dim resultado As Process = Process.Start("https://solicitudes.example/")
+        Process.Start("https://solicitudes.example/")
 
     End Sub
     Private Function LoadAnswerText() As String
@@ -190,7 +190,7 @@ Partial Public Class frmAyuda
                 Call LoadLinkNodes(0, Nothing)
             End If
         Else
-            Dim elige As MsgBoxResult = MsgBox(gcEligeNodoPadre, MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, gcAteCli360)
+            MsgBox(gcEligeNodoPadre, MsgBoxStyle.OkOnly + MsgBoxStyle.Exclamation, gcAteCli360)
         End If
     End Sub
     Private Sub OnTextAreaEnter(sender As Object, e As EventArgs)

@@ -29,7 +29,7 @@ Partial Public Class frmAyuda
 
             Dim command As New SqliteDataAdapter(EmbeddedStringReader.ReadString(31239) & SqlSelectStr & EmbeddedStringReader.ReadString(31439), connection)
             dt = New DataTable
-            Dim dad As Integer = command.Fill(dt)
+            command.Fill(dt)
             connection.Dispose()
             Me.gridConsultas.DataSource = dt
 
@@ -288,7 +288,7 @@ Partial Public Class frmAyuda
     End Function
 
     Private Sub OnCodProductoChanged(sender As Object, e As EventArgs) Handles txtCodProducto.TextChanged
-        Dim numero As Integer = ApplyGridFilter(Me.txtCodProducto.Text, EmbeddedStringReader.ReadString(10798))
+        ApplyGridFilter(Me.txtCodProducto.Text, EmbeddedStringReader.ReadString(10798))
 
     End Sub
 

@@ -30,13 +30,13 @@ Partial Public Class frmAyuda
             ClearFields()
             ' Reloaded after clearing so the list includes the sending just recorded.
             LoadSendHistory()
-            lblMensajeEnviado.Visible = CBool(1)
+            lblMensajeEnviado.Visible = True
         Else
-            Dim sMensaje As MsgBoxResult = MsgBox("El direción de correo no tiene el formato adecuado." & vbCrLf &
+            MsgBox("El direción de correo no tiene el formato adecuado." & vbCrLf &
                              "Debe contener alguna letra(minúscula o mayúscula), seguido de '@' y algún punto '.'.",
                     vbInformation, Title:="ERROR")
             ' Focus returns to the email box so the address can be corrected.
-            Dim Opcion As Boolean = txtEmail.Focus()
+            txtEmail.Focus()
         End If
     End Sub
 
@@ -82,13 +82,13 @@ Partial Public Class frmAyuda
             LoadAudioNodes(8, Nothing)
             ' The Tag holds the found client id; it is reset to 0 when nothing is found.
             lblNomCliente.Tag = dtr("id")
-            Label5.Visible = CBool(1)
+            Label5.Visible = True
 
             LoadSendHistory()
         Else
             lblNomCliente.Text = "Cliente " & vbCrLf & "NO Localizado..."
             lblNomCliente.Tag = 0
-            Label5.Visible = CBool(0)
+            Label5.Visible = False
         End If
 
     End Sub
@@ -108,17 +108,17 @@ Partial Public Class frmAyuda
 
     Private Sub ShowButtonsPanel(sender As Object, e As EventArgs)
 
-        frBotones.Visible = CBool(1)
+        frBotones.Visible = True
 
     End Sub
 
     Private Sub DeleteSelectedRecords(sender As Object, e As EventArgs)
 
-        Dim I1 As Integer = _database.Delete_BD_Local("Historial_Clientes", "id=" & _historialId)
-        Dim I2 As Integer = _database.Delete_BD_Local("consultas", "id=" & _consultaId)
+        _database.Delete_BD_Local("Historial_Clientes", "id=" & _historialId)
+        _database.Delete_BD_Local("consultas", "id=" & _consultaId)
 
         ClearFields()
-        frBotones.Visible = CBool(0)
+        frBotones.Visible = False
     End Sub
 
     Private Sub ResetEmailHighlight(sender As Object, e As EventArgs) Handles txtEmail.LostFocus
@@ -126,8 +126,8 @@ Partial Public Class frmAyuda
     End Sub
 
     Private Sub OnEmailTextChanged(sender As Object, e As EventArgs) Handles txtEmail.TextChanged
-        _greetByEmail = CBool(1)
-        lblMensajeEnviado.Visible = CBool(0)
+        _greetByEmail = True
+        lblMensajeEnviado.Visible = False
 
     End Sub
 
@@ -144,7 +144,7 @@ Partial Public Class frmAyuda
 
     Private Sub OnTpvChecked(sender As Object, e As EventArgs) Handles optTPV.CheckedChanged
         If _hasLoaded = True Then
-            If _optTPV.Checked = True Then
+            If optTPV.Checked = True Then
                 _previewMode = "Server TPV"
                 CargarVistaPrevia()
             End If

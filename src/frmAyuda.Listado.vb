@@ -14,7 +14,7 @@ Partial Public Class frmAyuda
 
             Call ejecutarAzure(comando)
 
-            Dim r = MsgBox(conArbCarg, vbInformation, titulo)
+            MsgBox(conArbCarg, vbInformation, titulo)
             Call LoadProgramData()
 
 
@@ -92,7 +92,7 @@ Partial Public Class frmAyuda
                 fechaDesdeN = CLng(dr.Item(Fecha))
 
             Catch ex As Exception
-                Dim result = MessageBox.Show(ex.Message)
+                MessageBox.Show(ex.Message)
             End Try
         End While
         dr.Close()
@@ -155,7 +155,7 @@ Partial Public Class frmAyuda
             ficheroTexto.Close()
 
         Catch ex As Exception
-            Dim result = MessageBox.Show(ex.Message)
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 

@@ -119,7 +119,7 @@ Partial Public Class frmAyuda
             ElseIf _previewMode = "Gratisoft" Then
                 optGratisoft.Checked = True
             Else
-                _optTPV.Checked = True
+                optTPV.Checked = True
 
             End If
 
@@ -132,9 +132,9 @@ Partial Public Class frmAyuda
         ' Process.Start.
         If File.Exists(Application.StartupPath & "\EditarMaterial.exe") Then
 
-            Dim frame = Process.Start(Application.StartupPath & "\EditarMaterial.exe")
+            Process.Start(Application.StartupPath & "\EditarMaterial.exe")
         Else
-            Dim resp = MsgBox("El programa EditarMaterial.exe no se encuentra en " & Application.StartupPath & ". Error." & vbCrLf & vbCrLf &
+            MsgBox("El programa EditarMaterial.exe no se encuentra en " & Application.StartupPath & ". Error." & vbCrLf & vbCrLf &
                               "Póngase en contacto con soporte@empresa.example para poder solventarlo.", vbCritical, "Informando de Errores")
 
         End If
@@ -240,13 +240,13 @@ Partial Public Class frmAyuda
             cbPrograma.SelectedIndex = v.programa
             cbTipoPrograma.SelectedIndex = v.tipoPrograma
 
-            frTextoAudio.Visible = Not False
+            frTextoAudio.Visible = True
 
             ' This runs once per marked change, because _copyBranchMarked is reset right after.
             If _copyBranchMarked = True Then
                 Dim sql = "select * from " & _treeTableName & " where idCategoria=" & v.IdCategoria & " and idTipoPrograma=" & _copyBranchId
                 _database.GrabacionBD(sql)
-                Dim exito = ejecutarAzure(sql)
+                ejecutarAzure(sql)
                 _copyBranchMarked = False
 
                 MsgBox("Categoria de recursos actualizada correctamente. ", vbInformation, addSignature)

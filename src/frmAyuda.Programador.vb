@@ -18,7 +18,7 @@ Partial Public Class frmAyuda
                 LoadLinkNodes(0, Nothing)
             End If
         Else
-            Dim Resultado As MsgBoxResult = MsgBox(Utilidades.Alertas("Seleccione el nodo al que le desea modificar la pregunta relacionada"), vbOKOnly + 8194 + 48 + 0, Utilidades.Configuracion.Titulo)
+            MsgBox(Utilidades.Alertas("Seleccione el nodo al que le desea modificar la pregunta relacionada"), vbOKOnly + 8194 + 48 + 0, Utilidades.Configuracion.Titulo)
         End If
     End Sub
 

@@ -29,8 +29,7 @@ Partial Public Class frmAyuda
             Else
                 'En el campo anterior pondremos el texto que había previamente
                 _database.GrabacionBD("UPDATE CNT_RESPUESTAS SET ANTERIOR = DATO WHERE ID = " & nuevoId)
-                Dim dDatos As Boolean
-                dDatos = ejecutarAzure("UPDATE CNT_RESPUESTAS SET ANTERIOR = DATO WHERE ID = " & nuevoId)
+                ejecutarAzure("UPDATE CNT_RESPUESTAS SET ANTERIOR = DATO WHERE ID = " & nuevoId)
 
             End If
 
@@ -46,8 +45,7 @@ Partial Public Class frmAyuda
 
             ' The same statement goes to the local database first and then to the cloud copy.
             _database.GrabacionBD(mensajeRef)
-            Dim outBDRef As Boolean
-            outBDRef = ejecutarAzure(mensajeRef)
+            ejecutarAzure(mensajeRef)
 
             RegistrarRespuesta(txtRespuestaTexto.Text, nuevoId)
 
@@ -212,7 +210,7 @@ Partial Public Class frmAyuda
         Dim adaptadorX As New SqliteDataAdapter(SQL, _database.conexion)
         _categoriesDataSet = New DataSet("dsAnterior")
         _categoriesDataSet.Reset()
-        Dim cuantos As Integer = adaptadorX.Fill(_categoriesDataSet, TB_BUSQUEDA)
+        adaptadorX.Fill(_categoriesDataSet, TB_BUSQUEDA)
     End Sub
     ''' <summary>
     ''' Rows whose parent reference equals intIdPadre become children of nodePadre, and each child

@@ -43,10 +43,10 @@ Partial Public Class frmAyuda
         If oTabla.Read() AndAlso Not IsDBNull(oTabla.Item("")) Then
             GetNextSendId = oTabla.Item("") + 1
             'Actualizo en la BD el el ultimo Codigo para que en siguientes ocasiones no me vuelva a generar el mismo
-            Dim resultado As Integer = _database.Update_BD_Local("", " cod = '" & GetNextSendId + 1 & "'", "COD_HISTENVIO")
+            _database.Update_BD_Local("", " cod = '" & GetNextSendId + 1 & "'", "COD_HISTENVIO")
         Else
             'Si no hay datos me creo el nuevo preoducto partiendo de que el primero no va a existir
-            Dim resultado As Integer = _database.Insert_BD_Local("", " cod = '" & GetNextSendId + 1 & "'", "")
+            _database.Insert_BD_Local("", " cod = '" & GetNextSendId + 1 & "'", "")
         End If
     End Function
 
@@ -63,7 +63,7 @@ Partial Public Class frmAyuda
         mensaje = mensaje & "" & codEmpleado & "'"
         mensaje = mensaje & "" & codPregunta & "'"
         mensaje = mensaje & "" & codRespuesta & "'"
-        Dim resultado As Integer = _database.Insert_BD_Local("", mensaje, "")
+        _database.Insert_BD_Local("", mensaje, "")
 
     End Sub
 
@@ -74,18 +74,16 @@ Partial Public Class frmAyuda
             Dim idPadre As Long = GetParentId()
 
             If idPadre > 0 Then
-                Dim resCodNumCliente As Integer
-                resCodNumCliente = _database.GrabacionBD("Update " & _answerTableName & "" & idPadre)
+                _database.GrabacionBD("Update " & _answerTableName & "" & idPadre)
 
-                Dim r As Boolean = ejecutarAzure("Update " & _answerTableName & "" & idPadre)
+                ejecutarAzure("Update " & _answerTableName & "" & idPadre)
             End If
             cod_respuesta = GetNextChildId()
 
             'Meto el valor de la pregunta en la base de datos
-            Dim resCodNumPregunta As Integer
             Dim sSQLUpdate As String
             sSQLUpdate = "Update " & _treeTableName & " set " & cod_respuesta & " Where cod = " & lblIdPadre.Tag
-            resCodNumPregunta = _database.GrabacionBD(sSQLUpdate)
+            _database.GrabacionBD(sSQLUpdate)
 
             ejecutarAzure(sSQLUpdate)
 
@@ -101,7 +99,7 @@ Partial Public Class frmAyuda
 
             'Ocultamos el panel de respuesta
             Panel2.Visible = False
-            Dim resultado As MsgBoxResult = MsgBox("", MsgBoxStyle.Information)
+            MsgBox("", MsgBoxStyle.Information)
         End If
     End Sub
 
@@ -143,10 +141,9 @@ Partial Public Class frmAyuda
             'Sentencia SQL que pongo segun el resultado
             If resultado = MsgBoxResult.Yes Then
                 'Meto el valor de la pregunta en la base de datos
-                Dim resCodNumPregunta As Integer
-                resCodNumPregunta = _database.GrabacionBD("Update " & _treeTableName & " set LEIDO = true Where cod = " & lblIdPadre.Tag)
+                _database.GrabacionBD("Update " & _treeTableName & " set LEIDO = true Where cod = " & lblIdPadre.Tag)
 
-                Dim re As Integer = _database.GrabacionBD("Update " & _answerTableName & "" & txtRespuestaCliente.Tag)
+                _database.GrabacionBD("Update " & _answerTableName & "" & txtRespuestaCliente.Tag)
 
                 'Podria actualizar mis ultimos conocimientos con resultados diferentes
                 LoadProgramData()

@@ -81,7 +81,7 @@ Partial Public Class frmPrincipal
             txtEmail.Text = CStr(reader.Item(EmbeddedStringReader.ReadString(10698)))
             ' IIf evaluates both arms before choosing, so each optional column is read either way.
             ' IsDBNull only decides whether its separator and value are appended.
-            lblNomCliente.Text = CStr(EmbeddedStringReader.ReadString(10709) & reader.Item(EmbeddedStringReader.ReadString(10728)) & IIf(IsDBNull(reader.Item(EmbeddedStringReader.ReadString(10741))), "", EmbeddedStringReader.ReadString(10772) & reader.Item(EmbeddedStringReader.ReadString(10741))) & IIf(IsDBNull(reader.Item(EmbeddedStringReader.ReadString(10779))), "", EmbeddedStringReader.ReadString(10772) & reader.Item(EmbeddedStringReader.ReadString(10779))))
+            lblNomCliente.Text = EmbeddedStringReader.ReadString(10709) & reader.Item(EmbeddedStringReader.ReadString(10728)) & IIf(IsDBNull(reader.Item(EmbeddedStringReader.ReadString(10741))), "", EmbeddedStringReader.ReadString(10772) & reader.Item(EmbeddedStringReader.ReadString(10741))) & IIf(IsDBNull(reader.Item(EmbeddedStringReader.ReadString(10779))), "", EmbeddedStringReader.ReadString(10772) & reader.Item(EmbeddedStringReader.ReadString(10779)))
 
             lblNomCliente.Tag = reader.Item(EmbeddedStringReader.ReadString(10798))
             If frFirmasSolver.Visible Then
@@ -172,7 +172,7 @@ Partial Public Class frmPrincipal
         Me.SetPanelsVisible(EmbeddedDataReader.ReadInt32(10932) <> 0)
         txtPregunta.Text = ""
         txtRespuesta.Text = ""
-        Dim LPregunta As Boolean = txtPregunta.Focus
+        txtPregunta.Focus()
     End Sub
 
     Private Sub HandleCancelClick(sender As Object, e As EventArgs) Handles cmdCancelar.Click
@@ -251,7 +251,7 @@ Partial Public Class frmPrincipal
         Txtsql = Txtsql & EmbeddedStringReader.ReadString(38264) & Replace(txtPregunta.Text, "'", "''") & EmbeddedStringReader.ReadString(11111)
         Txtsql = Txtsql & EmbeddedStringReader.ReadString(38283) & CStr(CodArbolRegeneracion) & EmbeddedStringReader.ReadString(11111)
 
-        Dim ok As Integer = _database.Insert_BD_Local(EmbeddedStringReader.ReadString(38310), Txtsql, "")
+        _database.Insert_BD_Local(EmbeddedStringReader.ReadString(38310), Txtsql, "")
 
         ClearInputs()
         ' LoadAllAnswers runs while _isNewAnswer is still set. The HandleCancelClick call after
@@ -294,7 +294,7 @@ Partial Public Class frmPrincipal
                 ' Each chunk row stores a position derived from the loop index, so chunks sharing
                 ' one id keep their order.
                 vTxtsql = vTxtsql & EmbeddedStringReader.ReadString(11135) & CStr(i + EmbeddedDataReader.ReadInt32(11016)) & EmbeddedStringReader.ReadString(11111)
-                Dim okPregunta As Integer = _database.Insert_BD_Local(EmbeddedStringReader.ReadString(32273), vTxtsql, "")
+                _database.Insert_BD_Local(EmbeddedStringReader.ReadString(32273), vTxtsql, "")
 
             Next i
 

@@ -37,10 +37,8 @@ Partial Public Class frmPrincipal
         ' The guide is looked up in the application folder and opened with the program associated
         ' with PDF files.
         If System.IO.File.Exists(Application.StartupPath & "\Instrucciones.pdf") = True Then
-            'creamos el proceso para ejecutar el pdf
-            Dim proceso As Process
             'iniciamos el proceso con el pdf como parámetro
-            proceso = System.Diagnostics.Process.Start(Application.StartupPath & "\Instrucciones.pdf")
+            System.Diagnostics.Process.Start(Application.StartupPath & "\Instrucciones.pdf")
         Else
             MsgBox("No se encuentra el archivo " & Application.StartupPath & "\Instrucciones.pdf",
                   MsgBoxStyle.Critical, "Abrir Instrucciones")

@@ -119,7 +119,7 @@ Partial Public Class frmPrincipal
             lblMensajeEnviado.Visible = True
         Else
             MsgBox("La dirección de correo electrónico no está escrita correctamente", MsgBoxStyle.Critical, "Ejemplo Software")
-            Dim enfocado As Boolean = txtEmail.Focus
+            txtEmail.Focus()
         End If
     End Sub
 
@@ -184,8 +184,7 @@ Partial Public Class frmPrincipal
     End Sub
 
     Private Sub ConfirmDeleteAnswer(sender As Object, e As EventArgs) Handles cmdEliminarProveedor.Click
-        Dim n As Integer
-        n = _database.Delete_BD_Local("Problemas", "codigo=" & _problemIdToDelete)
+        _database.Delete_BD_Local("Problemas", "codigo=" & _problemIdToDelete)
         _database.Delete_BD_Local("Problemas_historial_solucion", "codigo=" & _resolutionIdToDelete)
         ClearInputs()
         LoadAllAnswers()
