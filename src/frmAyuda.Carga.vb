@@ -36,14 +36,14 @@ Partial Public Class frmAyuda
         If categoria.idAudio > 0 Then node.ForeColor = Color.DarkGreen
         If categoria.idRespuesta > 0 And categoria.idAudio > 0 Then node.ForeColor = Color.DarkBlue
         ' This colours the node and its direct children here. Each child is then passed to
-        ' ColorNodeTree2.
+        ' ColorSubtree.
         If PadreCon.Nodes.Count > 0 Then
             For Each nodo As TreeNode In PadreCon.Nodes
                 Dim categoria2 As Categoria = nodo.Tag
                 If categoria2.idRespuesta > 0 Then nodo.ForeColor = Color.DarkRed
                 If categoria2.idAudio > 0 Then nodo.ForeColor = Color.DarkGreen
                 If categoria2.idRespuesta > 0 And categoria2.idAudio > 0 Then nodo.ForeColor = Color.DarkBlue
-                Call ColorNodeTree2(nodo)
+                Call ColorSubtree(nodo)
             Next
         End If
 

@@ -153,13 +153,13 @@ Partial Public Class frmAyuda
                 nodo.ForeColor = Color.DarkGreen
             End If
             If categoria.idRespuesta > EmbeddedDataReader.ReadInt32(5736) And categoria.idAudio > EmbeddedDataReader.ReadInt32(5740) Then nodo.ForeColor = Color.DarkBlue
-            ' ColorNodeTree2 repeats the tests without idTexto. A red colour set from idTexto
+            ' ColorSubtree repeats the tests without idTexto. A red colour set from idTexto
             ' therefore stays unless an audio or answer rule overrides it.
-            ColorNodeTree2(nodo)
+            ColorSubtree(nodo)
         Next
     End Sub
 
-    Private Sub ColorNodeTree2(nodo As TreeNode)
+    Private Sub ColorSubtree(nodo As TreeNode)
         Dim categoria As Categoria = CType(nodo.Tag, Categoria)
         If categoria.idRespuesta > EmbeddedDataReader.ReadInt32(5744) Then nodo.ForeColor = Color.DarkRed
         If categoria.idAudio > EmbeddedDataReader.ReadInt32(5748) Then nodo.ForeColor = Color.DarkGreen
@@ -170,7 +170,7 @@ Partial Public Class frmAyuda
                 If categoriaHijo.idRespuesta > EmbeddedDataReader.ReadInt32(5764) Then hijo.ForeColor = Color.DarkRed
                 If categoriaHijo.idAudio > EmbeddedDataReader.ReadInt32(5768) Then hijo.ForeColor = Color.DarkGreen
                 If categoriaHijo.idRespuesta > EmbeddedDataReader.ReadInt32(5772) And categoriaHijo.idAudio > EmbeddedDataReader.ReadInt32(5776) Then hijo.ForeColor = Color.DarkBlue
-                ColorNodeTree2(hijo)
+                ColorSubtree(hijo)
             Next
         End If
     End Sub

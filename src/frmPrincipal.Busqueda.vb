@@ -86,7 +86,6 @@ Partial Public Class frmPrincipal
         Dim respuesta As String = ""
         Dim IDRespuesta As Long = 0
         Dim nombreImagen As String = ""
-        Dim tiempoInicio As DateTime = Date.Now
         Dim lector As DataTableReader = _database.ConsultaBD_DataTableReader(sentencia)
         ' The first row is read outside the loop to start the first group.
         If lector.Read Then
@@ -173,7 +172,6 @@ Partial Public Class frmPrincipal
         Dim pregunta As String = ""
         Dim IDPregunta As Long = 0
         Dim nombreImagen As String = ""
-        Dim tiempoInicio As DateTime = Date.Now
         Dim lector As DataTableReader = _database.ConsultaBD_DataTableReader(sentencia)
         While lector.Read
             indicePregunta = lector.Item("IDPREGUNTA")

@@ -55,8 +55,6 @@ Partial Public Class frmPrincipal
     End Sub
 
     Private Sub LoadSearchResults()
-        Dim i As Integer
-
         gridRespuestas.Rows.Clear()
         Dim miConsulta As String = "SELECT id, preguntas_id, respuesta, claves, id_preguntas_origen FROM SelmeLio_respuestas"
         ' The store filter applies only inside the company filter, so tienda is ignored when
@@ -83,7 +81,6 @@ Partial Public Class frmPrincipal
         Dim claves As String = ""
         Dim idPreguntaOrigen As Long = 0
         Dim respuesta_anterior = ""
-        Dim fechamodif = DateTime.Now
 
         'recorremos la tabla respuestas
         Dim MiDTR As DataTableReader = _database.ConsultaBD_DataTableReader(consulta)
@@ -97,7 +94,7 @@ Partial Public Class frmPrincipal
             idPreguntaOrigen = MiDTR.Item("id_preguntas_origen")
             respuesta_anterior = MiDTR.Item("respuesta")
 
-            i = gridRespuestas.Rows.Add
+            gridRespuestas.Rows.Add()
 
             Dim row As DataGridViewRow = gridRespuestas.Rows(gridRespuestas.Rows.Count - 1)
             row.Cells(0).Value = respuesta
@@ -106,7 +103,6 @@ Partial Public Class frmPrincipal
             row.Cells(6).Value = claves
             row.Cells(7).Value = idPreguntaOrigen
             row.Cells(10).Style.BackColor = frLeyendaPregunta.BackColor
-            row = Nothing
         End If
 
         While MiDTR.Read
@@ -117,7 +113,7 @@ Partial Public Class frmPrincipal
                 respuesta_anterior = respuesta_anterior & MiDTR.Item("respuesta")
             Else
 
-                i = gridRespuestas.Rows.Add
+                gridRespuestas.Rows.Add()
 
                 Dim row As DataGridViewRow = gridRespuestas.Rows(gridRespuestas.Rows.Count - 1)
                 row.Cells(0).Value = ""
@@ -125,7 +121,6 @@ Partial Public Class frmPrincipal
                 row.Cells(2).Value = respuesta_anterior
                 row.Cells(6).Value = claves
                 row.Cells(7).Value = idPreguntaOrigen
-                row = Nothing
 
                 'Siguiente pregunta y cabecera
                 preguntaAnt = MiDTR.Item("preguntas_id")
@@ -143,7 +138,6 @@ Partial Public Class frmPrincipal
                 row1.Cells(6).Value = claves
                 row1.Cells(7).Value = idPreguntaOrigen
                 row1.Cells(10).Style.BackColor = frLeyendaPregunta.BackColor
-                row1 = Nothing
 
             End If
         End While
@@ -151,14 +145,13 @@ Partial Public Class frmPrincipal
         ' The last question's answer is only flushed here. With no results it stays empty and no
         ' row is added.
         If respuesta_anterior.Length > 0 Then
-            i = gridRespuestas.Rows.Add
+            gridRespuestas.Rows.Add()
             Dim row1 As DataGridViewRow = gridRespuestas.Rows(gridRespuestas.Rows.Count - 1)
             row1.Cells(0).Value = ""
             row1.Cells(1).Value = preguntaAnt
             row1.Cells(2).Value = respuesta_anterior
             row1.Cells(6).Value = claves
             row1.Cells(7).Value = idPreguntaOrigen
-            row1 = Nothing
 
             respuesta = respuesta + 1
         End If
@@ -166,8 +159,6 @@ Partial Public Class frmPrincipal
     End Sub
 
     Private Sub LoadAllAnswers()
-        Dim i As Integer
-
         gridRespuestas.Rows.Clear()
         Dim miConsulta As String = "SELECT id, preguntas_id, respuesta, claves, id_preguntas_origen FROM SelmeLio_respuestas"
         If _database.idCliente > 0 Then
@@ -181,7 +172,6 @@ Partial Public Class frmPrincipal
         Dim respuesta_anterior = ""
         Dim idPreguntaOrigen As Long = 0
         Dim claves As String = ""
-        Dim fechamodif = DateTime.Now
 
         'recorremos la tabla respuestas
         Dim MiDTR As DataTableReader = _database.ConsultaBD_DataTableReader(miConsulta)
@@ -201,16 +191,14 @@ Partial Public Class frmPrincipal
             row.Cells(6).Value = claves
             row.Cells(7).Value = idPreguntaOrigen
             row.Cells(10).Style.BackColor = frLeyendaPregunta.BackColor
-            row = Nothing
 
-            i = gridRespuestas.Rows.Add
+            gridRespuestas.Rows.Add()
             Dim row1 As DataGridViewRow = gridRespuestas.Rows(gridRespuestas.Rows.Count - 1)
             row1.Cells(0).Value = ""
             row1.Cells(1).Value = preguntaAnt
             row1.Cells(2).Value = GetAnswerText(idPreguntaOrigen)
             row1.Cells(6).Value = claves
             row1.Cells(7).Value = idPreguntaOrigen
-            row1 = Nothing
 
             respuesta = respuesta + 1
         End While
