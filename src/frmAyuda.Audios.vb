@@ -234,7 +234,7 @@ Partial Public Class frmAyuda
 
         cmbVelocidad.Items.Clear()
         ' The offered speeds are 7, 8 and 9.
-        For i = 7 To 9 Step 1
+        For i = 7 To 9
             cmbVelocidad.Items.Add(i)
         Next
 

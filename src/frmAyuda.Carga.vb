@@ -28,8 +28,7 @@ Partial Public Class frmAyuda
             Call ColorNodeTree(node)
         Next
     End Sub
-    Private Sub ColorNodeTree(ByVal PadreCon As TreeNode)
-        Dim node As TreeNode = PadreCon
+    Private Sub ColorNodeTree(ByVal node As TreeNode)
         Dim categoria As Categoria = node.Tag
 
         If categoria.idRespuesta > 0 Then node.ForeColor = Color.DarkRed
@@ -37,8 +36,8 @@ Partial Public Class frmAyuda
         If categoria.idRespuesta > 0 And categoria.idAudio > 0 Then node.ForeColor = Color.DarkBlue
         ' This colours the node and its direct children here. Each child is then passed to
         ' ColorSubtree.
-        If PadreCon.Nodes.Count > 0 Then
-            For Each nodo As TreeNode In PadreCon.Nodes
+        If node.Nodes.Count > 0 Then
+            For Each nodo As TreeNode In node.Nodes
                 Dim categoria2 As Categoria = nodo.Tag
                 If categoria2.idRespuesta > 0 Then nodo.ForeColor = Color.DarkRed
                 If categoria2.idAudio > 0 Then nodo.ForeColor = Color.DarkGreen

@@ -99,12 +99,11 @@ Partial Public Class frmAyuda
             Dim objCategoria As Categoria = CType(e.Node.Tag, Categoria)
             Dim nombreCategoria As String = objCategoria.Descripcion
             If nombreCategoria.Contains(EmbeddedStringReader.ReadString(31551)) Then
-                Dim cadena As String = nombreCategoria
                 ' When the marker is present, only one segment of the split is kept as the name.
                 ' That index must exist in the split result or this throws.
                 Dim separadores As Char() = New Char(EmbeddedDataReader.ReadInt32(7492)) {}
                 separadores(EmbeddedDataReader.ReadInt32(7496)) = ChrW(EmbeddedDataReader.ReadInt32(7500))
-                nombreCategoria = cadena.Split(separadores)(EmbeddedDataReader.ReadInt32(7504))
+                nombreCategoria = nombreCategoria.Split(separadores)(EmbeddedDataReader.ReadInt32(7504))
             End If
 
             Me.txtIdAudio.Text = CStr(objCategoria.idAudio)

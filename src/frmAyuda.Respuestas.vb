@@ -5,7 +5,6 @@ Partial Public Class frmAyuda
 
     Private Sub LoadSendHistory()
         Dim sSQLRHistoricoEnvios As String
-        sSQLRHistoricoEnvios = ""
         sSQLRHistoricoEnvios = "SELECT TIPO_DESTINATARIO, COD_DESTINATARIO, DESCRIPCION, FECHA, HORA, DIRECCION, COD_PREGUNTA, COD_RESPUESTA FROM [HistoricoEnvios] WHERE " & _treeTableName & " = ''" & _treeTableName & "'' " & _treeTableName & " ( " & _treeTableName & " ( DIRECCION = ''" & Replace(txtEmail.Text.Trim, "'", "''") & ""
 
         If _database.idCliente > 0 Then
